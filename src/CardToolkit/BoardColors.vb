@@ -1,0 +1,3 @@
+Namespace CardToolkit
+
+End Namespace
