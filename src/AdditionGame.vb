@@ -175,10 +175,10 @@ Public Class AdditionGame : Inherits Game
     '
     ' Generate the digits to be used in the Numbers.
     '
-    inputCollection1 = Utilities.SetRanges(rangeLow1, rangeHigh1)
+    inputCollection1 = MyMath.Utilities.SetRanges(rangeLow1, rangeHigh1)
     ' The digit collections are built from the full, uncapped ranges, once per generation, and
     ' are reused for every draw.
-    inputCollection2 = Utilities.SetRanges(rangeLow2, rangeHigh2)
+    inputCollection2 = MyMath.Utilities.SetRanges(rangeLow2, rangeHigh2)
 
     '
     ' Generate random numbers for each group.
@@ -198,9 +198,9 @@ Public Class AdditionGame : Inherits Game
         ' First number.
         If Not Me.LimitSums.Limit Then
           number1.GeneratedValue = _
-            Utilities.GetRandomLong(rangeLow1, rangeHigh1, type1, inputCollection1)
+            MyMath.Utilities.GetRandomLong(rangeLow1, rangeHigh1, type1, inputCollection1)
           number2.GeneratedValue = _
-            Utilities.GetRandomLong(rangeLow2, rangeHigh2, type2, inputCollection2)
+            MyMath.Utilities.GetRandomLong(rangeLow2, rangeHigh2, type2, inputCollection2)
         Else
           ' Assign random number.
 
@@ -218,8 +218,8 @@ Public Class AdditionGame : Inherits Game
           ' At most 101 draws (0 To 100) inside the capped ranges. The first pair whose sum lies
           ' in sumMin..sumMax inclusive is kept.
           For i As Integer = 0 To 100
-            number1.GeneratedValue = Utilities.GetRandomLong(limitedRange1Low, limitedRange1High, type1, inputCollection1)
-            number2.GeneratedValue = Utilities.GetRandomLong(limitedRange2Low, limitedRange2High, type2, inputCollection2)
+            number1.GeneratedValue = MyMath.Utilities.GetRandomLong(limitedRange1Low, limitedRange1High, type1, inputCollection1)
+            number2.GeneratedValue = MyMath.Utilities.GetRandomLong(limitedRange2Low, limitedRange2High, type2, inputCollection2)
 
             ' Both bounds are inclusive. Both sides of And are always evaluated, which is
             ' harmless here because neither side has side effects.

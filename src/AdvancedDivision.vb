@@ -188,10 +188,10 @@ Public Class AdvancedDivisionGame
         ' are built once and reused for every draw.
         _rangeLow1 = NumberSet.CheckMinValue(_rangeLow1, _rangeHigh1)
         _rangeLow2 = NumberSet.CheckMinValue(_rangeLow2, _rangeHigh2)
-        Dim _plRanges1 As TCollection(Of DigitRange) = Utilities.SetRanges(_rangeLow1, _rangeHigh1)
-        Dim _plRanges2 As TCollection(Of DigitRange) = Utilities.SetRanges(_rangeLow2, _rangeHigh2)
-        Dim _plDifferences1() As Int32 = Utilities.GetDecimalPlaces(Me.Dividend.Decimals, 100)
-        Dim _plDifferences2() As Int32 = Utilities.GetDecimalPlaces(Me.Divisor.Decimals, 100)
+        Dim _plRanges1 As TCollection(Of DigitRange) = MyMath.Utilities.SetRanges(_rangeLow1, _rangeHigh1)
+        Dim _plRanges2 As TCollection(Of DigitRange) = MyMath.Utilities.SetRanges(_rangeLow2, _rangeHigh2)
+        Dim _plDifferences1() As Int32 = MyMath.Utilities.GetDecimalPlaces(Me.Dividend.Decimals, 100)
+        Dim _plDifferences2() As Int32 = MyMath.Utilities.GetDecimalPlaces(Me.Divisor.Decimals, 100)
 
         'randomly assign values and check for duplicates
         For Each _ng In _answerSet.Groups
@@ -205,10 +205,10 @@ Public Class AdvancedDivisionGame
         ' duplicate check sees, so nothing from a rejected draw carries over.
         LoopRandomValuesDivision:
             'assign random values
-            _number1.GeneratedValue = Utilities.GetRandomLong(_rangeLow1, _rangeHigh1, _distribution1, _plRanges1)
-            _number2.GeneratedValue = Utilities.GetRandomLong(_rangeLow2, _rangeHigh2, _distribution2, _plRanges2)
-            _number1.DecimalPlaces = _plDifferences1(Utilities.GetDecimalCounter)
-            _number2.DecimalPlaces = _plDifferences2(Utilities.GetDecimalCounter)
+            _number1.GeneratedValue = MyMath.Utilities.GetRandomLong(_rangeLow1, _rangeHigh1, _distribution1, _plRanges1)
+            _number2.GeneratedValue = MyMath.Utilities.GetRandomLong(_rangeLow2, _rangeHigh2, _distribution2, _plRanges2)
+            _number1.DecimalPlaces = _plDifferences1(MyMath.Utilities.GetDecimalCounter)
+            _number2.DecimalPlaces = _plDifferences2(MyMath.Utilities.GetDecimalCounter)
             _number1.Rounded = Me.Dividend.Round
             _number2.Rounded = Me.Divisor.Round
             _number1.Currency = Me.Currency
@@ -258,7 +258,7 @@ Public Class AdvancedDivisionGame
 
         For Each _number In numberGroup.Numbers
             If _number.Currency = True Then _number.DecimalPlaces = 2
-            If _number.Rounded = True Then _number.ModifiedValue = Utilities.RoundToHighestValue(_number.GeneratedValue) Else _number.ModifiedValue = _number.GeneratedValue
+            If _number.Rounded = True Then _number.ModifiedValue = MyMath.Utilities.RoundToHighestValue(_number.GeneratedValue) Else _number.ModifiedValue = _number.GeneratedValue
             _number.DecimalPadding = True
             _number.SetDecimalFormatting()
         Next

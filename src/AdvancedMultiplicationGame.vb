@@ -152,10 +152,10 @@ Public Class AdvancedMultiplicationGame
         _distribution2 = Me.Multiplier.Distribution
         _rangeLow1 = NumberSet.CheckMinValue(_rangeLow1, _rangeHigh1)
         _rangeLow2 = NumberSet.CheckMinValue(_rangeLow2, _rangeHigh2)
-        Dim _plRanges1 As TCollection(Of DigitRange) = Utilities.SetRanges(_rangeLow1, _rangeHigh1)
-        Dim _plRanges2 As TCollection(Of DigitRange) = Utilities.SetRanges(_rangeLow2, _rangeHigh2)
-        Dim _plDifferences1() As Int32 = Utilities.GetDecimalPlaces(Me.Multiplicand.Decimals, 100)
-        Dim _plDifferences2() As Int32 = Utilities.GetDecimalPlaces(Me.Multiplier.Decimals, 100)
+        Dim _plRanges1 As TCollection(Of DigitRange) = MyMath.Utilities.SetRanges(_rangeLow1, _rangeHigh1)
+        Dim _plRanges2 As TCollection(Of DigitRange) = MyMath.Utilities.SetRanges(_rangeLow2, _rangeHigh2)
+        Dim _plDifferences1() As Int32 = MyMath.Utilities.GetDecimalPlaces(Me.Multiplicand.Decimals, 100)
+        Dim _plDifferences2() As Int32 = MyMath.Utilities.GetDecimalPlaces(Me.Multiplier.Decimals, 100)
 
         'randomly assign values and check for duplicates
         For Each _ng In _answerSet.Groups
@@ -165,10 +165,10 @@ Public Class AdvancedMultiplicationGame
 
 Loop20:
             'assign random values
-            _number1.GeneratedValue = Utilities.GetRandomLong(_rangeLow1, _rangeHigh1, _distribution1, _plRanges1)
-            _number2.GeneratedValue = Utilities.GetRandomLong(_rangeLow2, _rangeHigh2, _distribution2, _plRanges2)
-            _number1.DecimalPlaces = _plDifferences1(Utilities.GetDecimalCounter)
-            _number2.DecimalPlaces = _plDifferences2(Utilities.GetDecimalCounter)
+            _number1.GeneratedValue = MyMath.Utilities.GetRandomLong(_rangeLow1, _rangeHigh1, _distribution1, _plRanges1)
+            _number2.GeneratedValue = MyMath.Utilities.GetRandomLong(_rangeLow2, _rangeHigh2, _distribution2, _plRanges2)
+            _number1.DecimalPlaces = _plDifferences1(MyMath.Utilities.GetDecimalCounter)
+            _number2.DecimalPlaces = _plDifferences2(MyMath.Utilities.GetDecimalCounter)
             _number1.Rounded = Me.Multiplicand.Round
             _number2.Rounded = Me.Multiplier.Round
             _number1.Currency = Me.Currency
@@ -211,7 +211,7 @@ Loop20:
 
         For Each _number In numberGroup.Numbers
             If _number.Currency = True Then _number.DecimalPlaces = 2
-            If _number.Rounded = True Then _number.ModifiedValue = Utilities.RoundToHighestValue(_number.GeneratedValue) Else _number.ModifiedValue = _number.GeneratedValue
+            If _number.Rounded = True Then _number.ModifiedValue = MyMath.Utilities.RoundToHighestValue(_number.GeneratedValue) Else _number.ModifiedValue = _number.GeneratedValue
             _number.DecimalPadding = True
             _number.SetDecimalFormatting()
         Next
@@ -227,7 +227,7 @@ Loop20:
     Private Sub CalculateSolution(ByVal numberGroup As NumberGroup)
         numberGroup.Solution.DecimalValue = numberGroup.Numbers(0).DecimalValue * numberGroup.Numbers(1).DecimalValue
         numberGroup.Solution.Currency = Me.Currency
-        numberGroup.Solution.DecimalPlaces = Utilities.GetNumberOfDecimalPlaces(numberGroup.Solution.DecimalValue)
+        numberGroup.Solution.DecimalPlaces = MyMath.Utilities.GetNumberOfDecimalPlaces(numberGroup.Solution.DecimalValue)
         numberGroup.Solution.DecimalPadding = False
         numberGroup.Solution.SetFormatting()
     End Sub

@@ -157,8 +157,8 @@ Public Class DivisionGame : Inherits Game
     '
     ' Generate the digits to be used in the Numbers.
     '
-    inputCollection1 = Utilities.SetRanges(rangeLow1, rangeHigh1)
-    inputCollection2 = Utilities.SetRanges(rangeLow2, rangeHigh2)
+    inputCollection1 = MyMath.Utilities.SetRanges(rangeLow1, rangeHigh1)
+    inputCollection2 = MyMath.Utilities.SetRanges(rangeLow2, rangeHigh2)
 
     '
     ' Generate random numbers for each group.
@@ -175,9 +175,9 @@ Public Class DivisionGame : Inherits Game
       ' and a group still duplicated after that is kept and counted.
       Do
         number1.GeneratedValue = _
-          Utilities.GetRandomLong(rangeLow1, rangeHigh1, type1, inputCollection1)
+          MyMath.Utilities.GetRandomLong(rangeLow1, rangeHigh1, type1, inputCollection1)
         Dim generatedValue As Long = _
-          Utilities.GetRandomLong(rangeLow2, rangeHigh2, type2, inputCollection2)
+          MyMath.Utilities.GetRandomLong(rangeLow2, rangeHigh2, type2, inputCollection2)
         ' Because the dividend is built this way, every problem divides exactly. For example,
         ' divisor 7 and quotient 6 give 42, with the clue "42 ÷ 7 =" and the answer 6.
         number2.GeneratedValue = number1.GeneratedValue * generatedValue

@@ -65,7 +65,7 @@ Public Class FormImportWordlist
       End If
 
       'Save the import path as default when hitting OK
-      FormWorkspace.AppSettings.ImportFolder = filePath
+      FormWorkspace.AppSettings.ImportFolder = Path.GetDirectoryName(filePath)
     End If
   End Sub
 

@@ -158,7 +158,7 @@ Public Class FractionsDecimalsGame
 
     ' Create the new denominators array based on users selected denominators
     ' Get the new denominator set based on the user's selected denominators
-    Dim denominatorsNew As Integer() = Utilities.GetRandomIntegerArray(Denominators, 200)
+    Dim denominatorsNew As Integer() = MyMath.Utilities.GetRandomIntegerArray(Denominators, 200)
 
     ' Generate and add the items
     For i As Integer = 0 To numberOfItems - 1
@@ -169,7 +169,7 @@ Public Class FractionsDecimalsGame
       Do
 
         ' Generate the denominator and ensure uniqueness
-        denominator = denominatorsNew(Utilities.GetRandomCounter200())
+        denominator = denominatorsNew(MyMath.Utilities.GetRandomCounter200())
         ' Next excludes its upper bound, so numerators run from 1 to denominator - 1 and every
         ' fraction is proper. A denominator of 1 gives 1/1; one below 1 makes Next throw.
         numerator = generator.Next(1, denominator)

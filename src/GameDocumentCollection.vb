@@ -18,7 +18,13 @@ Public Class GameDocumentCollection
 
            'set record id
            item.Index = Count - 1
+           ' The ID stays unique for the collection's life, so Item(id) finds the document after
+           ' others have been removed.
+           m_lastId += 1
+           item.ID = m_lastId
        End Sub
+
+       Private m_lastId As Long
 
        ''' <summary>
        ''' Linear search by ID, not by position. With duplicate IDs the first match wins. Returns

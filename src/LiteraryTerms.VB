@@ -5,7 +5,7 @@ Module LiteraryTerms
         Dim tp As GameDataItem
 
 
-        For i = 0 To 82
+        For i = 0 To 83
             tp = New GameDataItem
             AcquireData.Add(tp)
         Next
@@ -133,6 +133,7 @@ Module LiteraryTerms
         i += 1
         datacollection(i).Answer = "imagery"
         datacollection(i).Clue = "Figurative language used to evoke particular mental pictures."
+        i += 1
         datacollection(i).Answer = "irony"
         datacollection(i).Clue = "An expression of a meaning that contradicts the literal meaning,"
         i += 1

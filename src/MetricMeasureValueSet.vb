@@ -78,13 +78,17 @@ Public Class MetricMeasureValueSet
     End Sub
 
     ''' <summary>
-    ''' Only steps -6 to 6 and plus or minus 9 are mapped. Any other count, such as 7 or -8, returns
-    ''' 1, so the value stays unconverted.
+    ''' Steps -9 to 9 are mapped (a tonne is level 9, so tonne to centigram is 8 steps). Any other
+    ''' count returns 1, so the value stays unconverted.
     ''' </summary>
     Private Shared Function GetMultiplier(ByVal steps As Integer) As Decimal
         Select Case steps
             Case -9
                 Return 0.000000001D
+            Case -8
+                Return 0.00000001D
+            Case -7
+                Return 0.0000001D
             Case -6
                 Return 0.000001D
             Case -5
@@ -111,6 +115,10 @@ Public Class MetricMeasureValueSet
                 Return 100000D
             Case 6
                 Return 1000000D
+            Case 7
+                Return 10000000D
+            Case 8
+                Return 100000000D
             Case 9
                 Return 1000000000D
             Case Else

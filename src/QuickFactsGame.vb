@@ -15,7 +15,7 @@ Public Class QuickFactsGame
     Inherits Game
 
 #Region "Declarations"
-    Private _operation As QuickFactsOperationEnumerations = QuickFactsOperationEnumerations.Addition
+    Private _operation As QuickFactsOperationEnumeration = QuickFactsOperationEnumeration.Addition
     ''' <summary>
     ''' Both lists are pipe-separated integers. GetLimitedValuesArray converts every item with CInt,
     ''' so each item must be a whole number.
@@ -33,11 +33,11 @@ Public Class QuickFactsGame
     ''' </summary>
     <Browsable(True)> _
     <PropertyValueDisplayedAs(New String() {"Addition", "Subtraction", "Multiplication", "Division"})> _
-    Public Property Operation() As QuickFactsOperationEnumerations
+    Public Property Operation() As QuickFactsOperationEnumeration
         Get
             Return _operation
         End Get
-        Set(value As QuickFactsOperationEnumerations)
+        Set(value As QuickFactsOperationEnumeration)
             _operation = value
         End Set
     End Property
@@ -337,7 +337,7 @@ Public Class QuickFactsGame
     End Function
 
     ''' <summary>
-    ''' Returns every listed value once, in the order given by GetScrambledIntegers(count), which
+    ''' Returns every listed value once, in the order given by GetRandomizedIntegers(count), which
     ''' must supply count indexes in 0 to count - 1. Repeated values in the string stay repeated,
     ''' and an item CInt cannot convert throws.
     ''' </summary>
@@ -346,7 +346,7 @@ Public Class QuickFactsGame
         Dim values() As String = valuesString.Split(delimiter)
         Dim count As Integer = values.Length
         Dim returnArray((count - 1)) As Integer
-        Dim scrambledIndexes As TCollection(Of Integer) = GetScrambledIntegers(count)
+        Dim scrambledIndexes As TCollection(Of Integer) = GetRandomizedIntegers(count)
         Dim index As Integer
 
         For i = 0 To returnArray.Length - 1

@@ -30,6 +30,7 @@ Module RecentDocumentUtilities
                 Exit For
             End If
         Next
+        FormWorkspace.UpdateRecentDocuments()
     End Sub
 
     Public Sub CheckRecentDocuments()

@@ -554,7 +554,7 @@ Public Class UCallView
     ''' <param name="callItems">Collection of call items to print.</param>
     Private Sub BuildPages(ByVal callItems As CallItemCollection)
         Dim page As CallPage
-        Dim column As CallColumn
+        Dim column As CallPageColumn
         Dim row As CallPageRow = Nothing
         Dim rowHeight As Integer
         Dim maxHeight As Integer

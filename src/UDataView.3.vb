@@ -575,8 +575,8 @@ Partial Public Class UDataView
         result = CheckSpelling(startRowIndex, endRowIndex)
         If Not result.Canceled Then
             If startRowIndex <> 0 Then
-                startRowIndex = 0
                 endRowIndex = startRowIndex - 1
+                startRowIndex = 0
                 result = CheckSpelling(startRowIndex, endRowIndex)
             End If
         End If
@@ -590,8 +590,8 @@ Partial Public Class UDataView
     Private Function CheckSpelling(ByVal startRowIndex As Integer, ByVal endRowIndex As Integer) As SpellCheckResult
         Dim tCell As DataGridViewCell = Nothing
         Dim tResult As New SpellCheckResult
-        ' Stops before the last row, the uncommitted new row.
-        For rowIndex As Integer = startRowIndex To DataGridView1.Rows.Count - 2
+        ' Stops at endRowIndex, and before the last row, the uncommitted new row.
+        For rowIndex As Integer = startRowIndex To Math.Min(endRowIndex, DataGridView1.Rows.Count - 2)
             ' Step 2 visits columns 2 and 4 only, skipping picture column 3.
             For cellColumnIndex As Integer = 2 To 4 Step 2
                 tCell = DataGridView1.Rows(rowIndex).Cells(cellColumnIndex)

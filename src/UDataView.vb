@@ -4,11 +4,11 @@ Partial Public Class UDataView
 
 #Region " Public Events "
     ''' <summary>
-    ''' Both events are declared Private, so only code inside this class can attach handlers to them
-    ''' or raise them.
+    ''' RunSpellCheck is Private, so only code inside this class can attach handlers to it;
+    ''' DataChangedEvent is Public, so the game document can follow data edits.
     ''' </summary>
     Private Event RunSpellCheck As System.EventHandler(Of System.EventArgs)
-    Private Event DataChangedEvent As System.EventHandler(Of System.EventArgs)
+    Public Event DataChangedEvent As System.EventHandler(Of System.EventArgs)
 #End Region
 
 #Region " Private Objects "

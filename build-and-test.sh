@@ -1,0 +1,20 @@
+#!/bin/bash
+# Builds the program, the stand-ins and the tests, then runs the tests under Mono
+# (needs a display: run under xvfb-run, or with DISPLAY set, where there is none).
+set -eo pipefail
+cd "$(dirname "$0")"
+dotnet build tests/ZallaLorSchoolhouseBingo3.Tests.vbproj -nologo -v q
+dotnet build stubs/StandInServer/StandInServer.vbproj -nologo -v q
+packages=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')
+export MONO_IOMAP=all
+set +e
+# The tests write settings and games under a home of their own.
+HOME=$(mktemp -d) mono "$packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe" \
+    tests/bin/Debug/ZallaLorSchoolhouseBingo3.Tests.dll -parallel none -noshadow -xml tests/bin/results.xml
+rc=$?
+python3 - <<'PY'
+import xml.etree.ElementTree as ET
+a = ET.parse('tests/bin/results.xml').getroot().find('assembly')
+print(f"{a.get('passed')} passed, {a.get('failed')} failed, {a.get('skipped')} skipped")
+PY
+exit $rc

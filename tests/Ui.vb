@@ -1,0 +1,133 @@
+Imports System.Collections.Concurrent
+Imports System.Threading
+
+''' <summary>
+''' Runs test code on one long-lived UI thread, as the program runs its windows, and answers the
+''' modal dialogs the program opens (a dialog's answer is queued before the code that opens it).
+''' </summary>
+Friend Module Ui
+
+    Private ReadOnly Work As New BlockingCollection(Of Action)
+    Private ReadOnly Answers As New List(Of Func(Of Form, Boolean))
+    Private WithEvents AnswerTimer As Windows.Forms.Timer
+    Private ReadOnly UiThread As Thread = StartThread()
+
+    Private Function StartThread() As Thread
+        Dim t As New Thread(Sub()
+                                AnswerTimer = New Windows.Forms.Timer With {.Interval = 100}
+                                AnswerTimer.Start()
+                                For Each action As Action In Work.GetConsumingEnumerable()
+                                    action()
+                                Next
+                            End Sub)
+        t.IsBackground = True
+        t.SetApartmentState(ApartmentState.STA)
+        t.Start()
+        Return t
+    End Function
+
+    ''' <summary>
+    ''' Runs the action on the UI thread and waits for it; an exception it throws is thrown here.
+    ''' </summary>
+    Public Sub Run(ByVal action As Action)
+        Dim failure As Exception = Nothing
+        Using done As New ManualResetEventSlim
+            Work.Add(Sub()
+                         Try
+                             action()
+                         Catch ex As Exception
+                             failure = ex
+                         Finally
+                             done.Set()
+                         End Try
+                     End Sub)
+            If Not done.Wait(TimeSpan.FromMinutes(2)) Then Throw New TimeoutException("The UI thread did not finish.")
+        End Using
+        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+    End Sub
+
+    ''' <summary>
+    ''' Queues an answer for a modal dialog: the handler gets each open dialog (a message box
+    ''' too) and returns True once it has answered one; then it is used up.
+    ''' </summary>
+    Public Sub Answer(ByVal handler As Func(Of Form, Boolean))
+        SyncLock Answers
+            Answers.Add(handler)
+        End SyncLock
+    End Sub
+
+    ''' <summary>
+    ''' True when every queued answer has been used; clears the rest.
+    ''' </summary>
+    Public Function AllAnswered() As Boolean
+        SyncLock Answers
+            AllAnswered = Answers.Count = 0
+            Answers.Clear()
+        End SyncLock
+    End Function
+
+    ''' <summary>
+    ''' Answers the next dialog of type T by the handler, then closes it with the result.
+    ''' </summary>
+    Public Sub Answer(Of T As Form)(ByVal handler As Action(Of T), ByVal result As DialogResult)
+        Answer(Function(f)
+                   Dim dialog As T = TryCast(f, T)
+                   If dialog Is Nothing Then Return False
+                   handler(dialog)
+                   dialog.DialogResult = result
+                   Return True
+               End Function)
+    End Sub
+
+    ''' <summary>
+    ''' Answers the next message box with the button whose text is given (e.g. "&amp;No", "OK").
+    ''' </summary>
+    Public Sub AnswerMessage(ByVal buttonText As String, Optional ByVal seen As List(Of String) = Nothing)
+        Answer(Function(f)
+                   If f.GetType().Name <> "MessageBoxForm" Then Return False
+                   If seen IsNot Nothing Then seen.Add(MessageText(f))
+                   Dim buttons = CType(PrivateField(f, "buttons"), Button())
+                   For Each b As Button In buttons
+                       If b IsNot Nothing AndAlso b.Text.Replace("&", "") = buttonText Then b.PerformClick() : Return True
+                   Next
+                   f.Close()
+                   Return True
+               End Function)
+    End Sub
+
+    Private Function MessageText(ByVal f As Form) As String
+        Return CStr(PrivateField(f, "msgbox_text"))
+    End Function
+
+    ''' <summary>
+    ''' Mono's message box keeps its text and buttons in private fields.
+    ''' </summary>
+    Private Function PrivateField(ByVal f As Form, ByVal name As String) As Object
+        Return f.GetType().GetField(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)
+    End Function
+
+    Public Function AllControls(ByVal parent As Control) As IEnumerable(Of Control)
+        Return parent.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(AllControls(c)))
+    End Function
+
+    Private Sub AnswerTimer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles AnswerTimer.Tick
+        SyncLock Answers
+            For Each f As Form In Application.OpenForms.Cast(Of Form)().Reverse().ToList()
+                If Not f.Visible OrElse Not f.Modal Then Continue For
+                For Each handler In Answers
+                    If handler(f) Then Answers.Remove(handler) : Return
+                Next
+            Next
+        End SyncLock
+    End Sub
+
+    ''' <summary>
+    ''' Lets the window handle pending messages (layout, paint, timers).
+    ''' </summary>
+    Public Sub Pump(Optional ByVal times As Integer = 5)
+        For i As Integer = 1 To times
+            Application.DoEvents()
+        Next
+    End Sub
+
+End Module
