@@ -20,6 +20,7 @@ Public Class MetricMeasuresCategory
         End Set
     End Property
 
+    <System.ComponentModel.Browsable(True)> _
     Public Property Checked() As Boolean
         Get
             Return _checked
@@ -32,6 +33,7 @@ Public Class MetricMeasuresCategory
     ''' <summary>
     ''' Whether the selector's tree shows the category opened, kept so it reopens as it was left.
     ''' </summary>
+    <System.ComponentModel.Browsable(True)> _
     Public Property IsExpanded() As Boolean
         Get
             Return _isExpanded
@@ -48,8 +50,9 @@ Public Class MetricMeasuresCategory
     End Property
 
     ''' <summary>
-    ''' Writes one Category element: the category's own properties first, then one Unit element per
-    ''' unit in collection order, which is the order ReadMeasuresXml reads them back by.
+    ''' Writes one Category element: the category's stored (Browsable) properties first, then one Unit
+    ''' element per unit in collection order, which is the order ReadMeasuresXml reads them back by.
+    ''' Only the check and expansion states are stored; names and levels come from the game.
     ''' </summary>
     Public Function WriteXml(ByVal writer As XmlTextWriter) As XmlTextWriter
         If writer Is Nothing Then Return writer

@@ -46,6 +46,7 @@ Public Class MetricMeasuresUnit
         End Set
     End Property
 
+    <System.ComponentModel.Browsable(True)> _
     Public Property Checked() As Boolean
         Get
             Return _checked

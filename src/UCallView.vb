@@ -1141,6 +1141,7 @@ Public Class UCallView
 
         'Write this class's attributes to the xml file.
         writer.WriteStartElement("CallSheet", "http://www.acme.example")
+        writer = XmlUtilities.WriteProperties(writer, Me, String.Empty)
 
         'Write classes attributes and related classes properties.
         writer = MyProperties.WriteProperties(writer)

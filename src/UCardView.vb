@@ -1223,6 +1223,7 @@ Public Class UCardView
       '--------------------------------------------------------------------------------
       Call PreparePageSettingsForSave()
       writer.WriteStartElement("CardSheet", "http://www.zallalor.com")
+      writer = XmlUtilities.WriteProperties(writer, Me, String.Empty)
       writer = Me.MyProperties.WriteProperties(writer)
       writer.WriteEndElement() ' CardSheet
     End If

@@ -545,8 +545,8 @@ Partial Public Class UDataView
 
     Friend Property GameData() As GameDataCollection = New GameDataCollection
     Public Property GameGenerator As Game
-    Public Property GameStyle As String = String.Empty
-    Public Property IsGenerated As Boolean
+    <Browsable(True)> Public Property GameStyle As String = String.Empty
+    <Browsable(True)> Public Property IsGenerated As Boolean
     Public Property DataRequiresUpdate As Boolean
     Public Property CardSheetMustRedraw As Boolean = True
     Public Property CallSheetMustRedraw As Boolean = True

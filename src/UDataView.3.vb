@@ -723,6 +723,7 @@ Partial Public Class UDataView
         ' A missing writer is passed back with nothing written.
         If writer Is Nothing Then Return writer
         writer.WriteStartElement("DataView", "http://www.bingomaker.example")
+        writer = XmlUtilities.WriteProperties(writer, Me, String.Empty)
         ' Pulls the grid's current contents into GameData before it is written.
         UpdateGameData()
         writer = GameData.WriteProperties(writer)

@@ -7,8 +7,8 @@ Imports System.Xml.XPath
 
 ''' <summary>
 ''' Saves and loads an object's settings as XML: one child element per public read/write property
-''' the program's own classes declare (text, numbers, Boolean, enums, Color, Font and Image as
-''' base64 PNG). Collections, indexers and other objects are left to the callers, which write
+''' the program's own classes declare and mark Browsable(True) (text, numbers, Boolean, enums,
+''' Color, Font and Image as base64 PNG). Collections, indexers and other objects are left to the callers, which write
 ''' them as child elements of their own. Elements are matched by local name, whatever their
 ''' namespace.
 ''' </summary>
@@ -95,7 +95,7 @@ Module XmlUtilities
 
     ''' <summary>
     ''' The public read/write properties, without indexers, that the program's own classes declare
-    ''' and whose type is stored, by name.
+    ''' and mark Browsable(True), and whose type is stored, by name.
     ''' </summary>
     Private Function GetStoredProperties(ByVal type As Type) As Dictionary(Of String, PropertyInfo)
         Dim result As New Dictionary(Of String, PropertyInfo)
@@ -103,6 +103,8 @@ Module XmlUtilities
             If prop.CanRead AndAlso prop.CanWrite AndAlso prop.GetSetMethod() IsNot Nothing _
                 AndAlso prop.GetIndexParameters().Length = 0 _
                 AndAlso prop.DeclaringType.Assembly Is GetType(XmlUtilities).Assembly _
+                AndAlso Attribute.IsDefined(prop, GetType(System.ComponentModel.BrowsableAttribute)) _
+                AndAlso DirectCast(Attribute.GetCustomAttribute(prop, GetType(System.ComponentModel.BrowsableAttribute)), System.ComponentModel.BrowsableAttribute).Browsable _
                 AndAlso IsStoredType(prop.PropertyType) AndAlso Not result.ContainsKey(prop.Name) Then
                 result.Add(prop.Name, prop)
             End If

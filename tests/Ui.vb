@@ -114,6 +114,7 @@ Friend Module Ui
         SyncLock Answers
             For Each f As Form In Application.OpenForms.Cast(Of Form)().Reverse().ToList()
                 If Not f.Visible OrElse Not f.Modal Then Continue For
+                If Environment.GetEnvironmentVariable("UI_DEBUG") <> "" Then Console.WriteLine("dialog: " & f.GetType().Name & " " & f.Text & " " & If(f.GetType().Name = "MessageBoxForm", MessageText(f), ""))
                 For Each handler In Answers
                     If handler(f) Then Answers.Remove(handler) : Return
                 Next

@@ -10,11 +10,11 @@ Friend Module Workspace
         Dim ws As FormWorkspace = ProgramForms.Forms.FormWorkspace
         If Not ws.Visible Then
             MyGlobalVariables.Evaluation = True
+            ' The evaluation notice shows while the window is shown, unless it was hidden before.
+            Ui.Answer(Of FormInfoPop)((Sub(pop) pop.CheckBoxNoShow.Checked = False), DialogResult.OK)
             ws.Show()
-            If Not ws.AppSettings.MyInfoPops.HideEvaluation Then
-                Ui.Answer(Of FormInfoPop)((Sub(pop) pop.CheckBoxNoShow.Checked = False), DialogResult.OK)
-            End If
             Ui.Pump(20)
+            Ui.AllAnswered()
         End If
         Return ws
     End Function

@@ -165,6 +165,18 @@ Namespace DevComponents.DotNetBar.Controls
         Public Property Style As eDotNetBarStyle
 
         ''' <summary>
+        ''' With an owner-draw DrawMode the items are drawn here as their text (before any DrawItem handler).
+        ''' </summary>
+        Protected Overrides Sub OnDrawItem(e As DrawItemEventArgs)
+            e.DrawBackground()
+            If e.Index >= 0 AndAlso e.Index < Items.Count Then
+                TextRenderer.DrawText(e.Graphics, GetItemText(Items(e.Index)), e.Font, e.Bounds, e.ForeColor, TextFormatFlags.VerticalCenter Or TextFormatFlags.Left)
+            End If
+            e.DrawFocusRectangle()
+            MyBase.OnDrawItem(e)
+        End Sub
+
+        ''' <summary>
         ''' Fills the list with the names of the installed font families.
         ''' </summary>
         Public Sub LoadFonts()

@@ -80,9 +80,25 @@ Namespace DevComponents.DotNetBar
             Set(value As eOrientation)
                 m_orientation = value
                 FlowDirection = If(value = eOrientation.Vertical, FlowDirection.TopDown, FlowDirection.LeftToRight)
-                WrapContents = value = eOrientation.Horizontal
+                PerformLayout()
             End Set
         End Property
+
+        Private m_fitting As Boolean
+
+        ''' <summary>
+        ''' A row of items wraps onto more rows only when the panel is tall enough to show them; otherwise it stays
+        ''' one row, cut off at the right. A column never wraps.
+        ''' </summary>
+        Protected Overrides Sub OnLayout(levent As LayoutEventArgs)
+            If Not m_fitting Then
+                m_fitting = True
+                WrapContents = m_orientation = eOrientation.Horizontal
+                If WrapContents Then WrapContents = GetPreferredSize(New Size(Width, 0)).Height <= Height
+                m_fitting = False
+            End If
+            MyBase.OnLayout(levent)
+        End Sub
 
         ''' <summary>
         ''' Shows the items once the panel has its window (so that the designer has set all their properties).

@@ -171,7 +171,7 @@ Namespace DevComponents.DotNetBar
         ''' </summary>
         Protected Overridable Function CreateView() As Control
             Return New Button With {.FlatStyle = FlatStyle.Flat, .AutoSize = True, .AutoSizeMode = AutoSizeMode.GrowAndShrink,
-                .BackColor = Color.Transparent, .TextImageRelation = TextImageRelation.ImageBeforeText, .Padding = New Padding(2)}
+                .BackColor = Color.Transparent, .TextImageRelation = TextImageRelation.ImageBeforeText, .Margin = New Padding(1)}
         End Function
 
         ''' <summary>
@@ -308,8 +308,8 @@ Namespace DevComponents.DotNetBar
 
         Protected Overrides Function CreateView() As Control
             Dim panel As New FlowLayoutPanel With {.AutoSize = True, .AutoSizeMode = AutoSizeMode.GrowAndShrink,
-                .WrapContents = MultiLine, .BackColor = Color.Transparent, .Anchor = AnchorStyles.Left, .Padding = BackgroundStyle.Padding}
-            If BeginGroup Then panel.Margin = New Padding(12, 3, 3, 3)
+                .WrapContents = MultiLine, .BackColor = Color.Transparent, .Anchor = AnchorStyles.Left, .Padding = BackgroundStyle.Padding,
+                .Margin = New Padding(If(BeginGroup, 12, 0), 0, 0, 0)}
             If FixedSize.Width > 0 AndAlso FixedSize.Height > 0 Then
                 panel.AutoSize = False
                 panel.Size = FixedSize

@@ -83,6 +83,8 @@ Namespace DevComponents.DotNetBar
             Dim selected As Boolean = Owner.SelectedTab Is Me
             Dim b As Button = DirectCast(View, Button)
             b.FlatAppearance.BorderSize = 1
+            ' Tabs at the left all take the width of the widest.
+            b.Anchor = If(Owner.TabAlignment = eTabStripAlignment.Left, AnchorStyles.Left Or AnchorStyles.Right, AnchorStyles.Left Or AnchorStyles.Top)
             b.Font = If(selected, If(SelectedTabFont, Owner.SelectedTabFont), If(TabFont, Owner.TabFont))
             b.BackColor = If(selected, StyleManager.GetSchemeColor(eColorSchemePart.SuperTabItemCheckBackground), SystemColors.Control)
             b.ForeColor = If(selected, Color.White, SystemColors.ControlText)
@@ -157,6 +159,7 @@ Namespace DevComponents.DotNetBar
                 m_alignment = value
                 m_strip.Dock = If(value = eTabStripAlignment.Left, DockStyle.Left, DockStyle.Top)
                 m_strip.FlowDirection = If(value = eTabStripAlignment.Left, FlowDirection.TopDown, FlowDirection.LeftToRight)
+                ShowSelected()
             End Set
         End Property
 

@@ -19,12 +19,10 @@ Namespace VisualHint.SmartPropertyGrid
 
         Public Enum ValueNotValidBehaviorModes
             None
-            IgnoreAndRestore
         End Enum
 
         <Flags()>
         Public Enum ToolTipModes
-            None = 0
             DefaultToolTipMode = 1
             CommentToolTipMode = 2
         End Enum
@@ -256,7 +254,7 @@ Namespace VisualHint.SmartPropertyGrid
         End Property
 
         Private Sub RebuildIfDirty()
-            If Not _dirty Then Return
+            If Not _dirty OrElse IsDisposed Then Return
             _dirty = False
             _updating = True
             _rowsPanel.SuspendLayout()
