@@ -288,7 +288,7 @@ Public Class FormWorkspace
         TabControlDocuments.Tabs.Remove(tab)
         TabControlDocuments.Controls.Remove(tab.AttachedControl)
         tab.AttachedControl.Dispose()
-        TabControlDocuments.SelectedTabIndex = 0
+        TabControlDocuments.SelectedTabIndex = TabControlDocuments.Tabs.Count - 1
         UpdateCommands()
         Return True
     End Function

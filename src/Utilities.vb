@@ -157,6 +157,8 @@ Friend Module Utilities
             Catch ex As ArgumentNullException
             Catch ex As ArgumentException
             Catch ex As Runtime.Serialization.SerializationException
+                ' Mono's PrinterSettings cannot be serialized; its own Clone copies it.
+                If TypeOf value Is ICloneable Then Return DirectCast(value, ICloneable).Clone()
             Catch ex As Security.SecurityException
             Catch ex As Runtime.InteropServices.ExternalException
             Catch ex As OutOfMemoryException

@@ -10,11 +10,12 @@ Public Class StartTests
     Public Sub ProgramStartsToMainWindowWithStartPage()
         Dim seen As New List(Of String)
         Ui.Run(Sub()
+                   Workspace.Close()
                    Dim app As New MyApplication()
                    Dim check As New Timer With {.Interval = 500}
                    AddHandler check.Tick, Sub()
                                               Dim ws As FormWorkspace = MyProject.Forms.FormWorkspace
-                                              If Not ws.Visible OrElse ws.Modal OrElse Application.OpenForms.Count > 1 Then Return
+                                              If Not ws.Visible OrElse Application.OpenForms.Cast(Of Form)().Any(Function(f) f.Modal) Then Return
                                               check.Stop()
                                               Dim page As UStartPage = ws.TabControlPanelStart.Controls.OfType(Of UStartPage)().Single()
                                               seen.Add(ws.TabControlDocuments.SelectedTab.Text)

@@ -95,6 +95,19 @@ Friend Module Ui
                End Function)
     End Sub
 
+    ''' <summary>
+    ''' Answers the next open or save file dialog with the path (Mono's file dialog form has an
+    ''' editable file name box and an Open or Save button).
+    ''' </summary>
+    Public Sub AnswerFile(ByVal path As String)
+        Answer(Function(f)
+                   If f.GetType().Name <> "DialogForm" Then Return False
+                   AllControls(f).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown AndAlso c.Visible).Text = path
+                   AllControls(f).OfType(Of Button)().First(Function(b) b.Text.Contains("Save") OrElse b.Text.Contains("Open")).PerformClick()
+                   Return True
+               End Function)
+    End Sub
+
     Private Function MessageText(ByVal f As Form) As String
         Return CStr(PrivateField(f, "msgbox_text"))
     End Function

@@ -15,8 +15,43 @@ Friend Module Workspace
             ws.Show()
             Ui.Pump(20)
             Ui.AllAnswered()
+            ' The tests run from the test runner's folder, which has no Clipart folder beside it.
+            ws.AppSettings.ClipartFolder = IO.Path.GetTempPath()
         End If
         Return ws
+    End Function
+
+    ''' <summary>
+    ''' Closes the main window (its games unsaved), so the next Main() starts it afresh.
+    ''' </summary>
+    Public Sub Close()
+        Dim ws As FormWorkspace = ProgramForms.Forms.FormWorkspace
+        If Not ws.Visible Then Return
+        For i As Integer = 1 To 10
+            Ui.AnswerMessage("No")
+        Next
+        ws.Close()
+        Ui.Pump()
+        Ui.AllAnswered()
+    End Sub
+
+    ''' <summary>
+    ''' Makes a new game through the main window's New command, picking it by its text in the
+    ''' new-game list ("Classic Bingo (1-75)", a word list, "Blank Word List" or a math game).
+    ''' </summary>
+    Public Function NewGame(ByVal name As String) As UGameDoc
+        Dim ws As FormWorkspace = Main()
+        Ui.Answer(Of FormNewGame)(Sub(picker)
+                                      picker.TreeViewGames.SelectedNode = AllNodes(picker.TreeViewGames.Nodes).First(Function(n) n.Text = name)
+                                      picker.ButtonOk.PerformClick()
+                                  End Sub, DialogResult.OK)
+        ws.ButtonItemNew.RaiseClick()
+        Ui.Pump(10)
+        Return ws.ActiveGame
+    End Function
+
+    Private Function AllNodes(ByVal nodes As TreeNodeCollection) As IEnumerable(Of TreeNode)
+        Return nodes.Cast(Of TreeNode)().SelectMany(Function(n) {n}.Concat(AllNodes(n.Nodes)))
     End Function
 
 End Module

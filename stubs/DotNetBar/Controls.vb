@@ -1,6 +1,6 @@
 ' Stand-in for the plain controls of DevComponents.DotNetBar, DevComponents.DotNetBar.Controls, DevComponents.Editors
 ' and DevComponents.Editors.DateTimeAdv (a commercial library that can't be had here): each is the Windows Forms
-' control it extends, with the library's extra settings as plain properties.
+' control it extends (the month calendar is drawn here), with the library's extra settings as plain properties.
 
 Namespace DevComponents.DotNetBar
 
@@ -265,10 +265,24 @@ End Namespace
 Namespace DevComponents.Editors.DateTimeAdv
 
     ''' <summary>
-    ''' A month calendar that shows the month of DisplayMonth.
+    ''' A month calendar showing the month of DisplayMonth (drawn here: the Windows Forms month calendar draws no
+    ''' days under Mono), with buttons to the previous and next month and today marked.
     ''' </summary>
     Public Class MonthCalendarAdv
-        Inherits MonthCalendar
+        Inherits Control
+
+        Private Const HeaderHeight As Integer = 32
+        Private m_month As Date = New Date(Today.Year, Today.Month, 1)
+        Private ReadOnly m_previous As New Button With {.Text = "<", .FlatStyle = FlatStyle.Flat, .Size = New Size(28, 24)}
+        Private ReadOnly m_next As New Button With {.Text = ">", .FlatStyle = FlatStyle.Flat, .Size = New Size(28, 24)}
+
+        Public Sub New()
+            SetStyle(ControlStyles.ResizeRedraw Or ControlStyles.OptimizedDoubleBuffer Or ControlStyles.SupportsTransparentBackColor, True)
+            Controls.Add(m_previous)
+            Controls.Add(m_next)
+            AddHandler m_previous.Click, Sub() DisplayMonth = m_month.AddMonths(-1)
+            AddHandler m_next.Click, Sub() DisplayMonth = m_month.AddMonths(1)
+        End Sub
 
         Public ReadOnly Property BackgroundStyle As New DevComponents.DotNetBar.ElementStyle
         Public ReadOnly Property CommandsBackgroundStyle As New DevComponents.DotNetBar.ElementStyle
@@ -276,46 +290,53 @@ Namespace DevComponents.Editors.DateTimeAdv
         Public Property ContainerControlProcessDialogKey As Boolean
         Public Property DaySize As Size
         Public Property MarkedDates As Date()
-
         Public Property AnnuallyMarkedDates As Date()
-            Get
-                Return AnnuallyBoldedDates
-            End Get
-            Set(value As Date())
-                AnnuallyBoldedDates = value
-            End Set
-        End Property
-
         Public Property MonthlyMarkedDates As Date()
-            Get
-                Return MonthlyBoldedDates
-            End Get
-            Set(value As Date())
-                MonthlyBoldedDates = value
-            End Set
-        End Property
         Public Property WeeklyMarkedDays As DayOfWeek()
 
         Public Property DisplayMonth As Date
             Get
-                Return New Date(SelectionStart.Year, SelectionStart.Month, 1)
+                Return m_month
             End Get
             Set(value As Date)
-                SetDate(value)
+                m_month = New Date(value.Year, value.Month, 1)
+                Invalidate()
             End Set
         End Property
 
+        Protected Overrides Sub OnLayout(levent As LayoutEventArgs)
+            MyBase.OnLayout(levent)
+            m_previous.Location = New Point(4, 4)
+            m_next.Location = New Point(Width - m_next.Width - 4, 4)
+        End Sub
+
         ''' <summary>
-        ''' A transparent colour (which the month calendar can't show) keeps the current one.
+        ''' Draws the month name, the day names and a 7-column grid of the days.
         ''' </summary>
-        Public Overrides Property BackColor As Color
-            Get
-                Return MyBase.BackColor
-            End Get
-            Set(value As Color)
-                If value.A = 255 Then MyBase.BackColor = value
-            End Set
-        End Property
+        Protected Overrides Sub OnPaint(e As PaintEventArgs)
+            MyBase.OnPaint(e)
+            Dim g As Graphics = e.Graphics
+            Dim format As Globalization.DateTimeFormatInfo = Globalization.CultureInfo.CurrentCulture.DateTimeFormat
+            Using bold As New Font(Font, FontStyle.Bold)
+                TextRenderer.DrawText(g, m_month.ToString("MMMM yyyy"), bold, New Rectangle(0, 0, Width, HeaderHeight), ForeColor)
+                Dim cellW As Integer = Width \ 7, cellH As Integer = Math.Max(1, (Height - HeaderHeight) \ 7)
+                Dim first As Integer = format.FirstDayOfWeek
+                For col As Integer = 0 To 6
+                    TextRenderer.DrawText(g, format.AbbreviatedDayNames((first + col) Mod 7), bold, New Rectangle(col * cellW, HeaderHeight, cellW, cellH), ForeColor)
+                Next
+                Dim offset As Integer = (m_month.DayOfWeek - first + 7) Mod 7
+                For day As Integer = 1 To Date.DaysInMonth(m_month.Year, m_month.Month)
+                    Dim cell As Integer = offset + day - 1
+                    Dim r As New Rectangle((cell Mod 7) * cellW, HeaderHeight + (cell \ 7 + 1) * cellH, cellW, cellH)
+                    If New Date(m_month.Year, m_month.Month, day) = Today Then
+                        Using p As New Pen(DevComponents.DotNetBar.StyleManager.GetSchemeColor(DevComponents.DotNetBar.eColorSchemePart.SuperTabItemCheckBackground), 2)
+                            g.DrawRectangle(p, r.X + 2, r.Y + 2, r.Width - 4, r.Height - 4)
+                        End Using
+                    End If
+                    TextRenderer.DrawText(g, day.ToString(), Font, r, ForeColor)
+                Next
+            End Using
+        End Sub
     End Class
 
 End Namespace

@@ -173,7 +173,7 @@ Namespace DevComponents.DotNetBar
                     m_flow = New FlowLayoutPanel With {.Dock = DockStyle.Fill, .BackColor = Color.Transparent}
                     Controls.Add(m_flow)
                 End If
-                ItemHost.Fill(m_flow, Items, 0, Font)
+                ItemHost.Fill(m_flow, Items, 0)
             End If
             ResumeLayout()
         End Sub

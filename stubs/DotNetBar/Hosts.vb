@@ -8,7 +8,7 @@ Namespace DevComponents.DotNetBar
     ''' </summary>
     Friend Module ItemHost
 
-        Friend Sub Fill(panel As Control, items As SubItemsCollection, spacing As Integer, font As Font)
+        Friend Sub Fill(panel As Control, items As SubItemsCollection, spacing As Integer)
             panel.SuspendLayout()
             panel.Controls.Clear()
             For Each item As BaseItem In items
@@ -106,7 +106,7 @@ Namespace DevComponents.DotNetBar
         Private Sub ShowItems()
             If Not IsHandleCreated Then Exit Sub
             ApplyBackground()
-            ItemHost.Fill(Me, Items, m_spacing, Font)
+            ItemHost.Fill(Me, Items, m_spacing)
         End Sub
 
         Protected Overrides Sub OnHandleCreated(e As EventArgs)

@@ -316,12 +316,12 @@ Namespace DevComponents.DotNetBar
             Else
                 panel.MinimumSize = FixedSize
             End If
-            ItemHost.Fill(panel, SubItems, ItemSpacing, Nothing)
+            ItemHost.Fill(panel, SubItems, ItemSpacing)
             Return panel
         End Function
 
         Protected Overrides Sub OnSubItemsChanged()
-            If View IsNot Nothing Then ItemHost.Fill(View, SubItems, ItemSpacing, Nothing)
+            If View IsNot Nothing Then ItemHost.Fill(View, SubItems, ItemSpacing)
         End Sub
 
         Protected Overrides Sub RefreshView()

@@ -117,6 +117,7 @@ Namespace VisualHint.SmartPropertyGrid
         ''' <summary>The value that the nth displayed string stands for.</summary>
         Friend Function ValueAt(ByVal index As Integer) As Object
             If UnderlyingType Is GetType(Boolean) Then Return index = 0
+            If Not UnderlyingType.IsEnum Then Return GetDisplayedValues()(index)
             Return [Enum].GetValues(UnderlyingType).GetValue(index)
         End Function
 

@@ -1,0 +1,276 @@
+Imports System.IO
+Imports ZallaLor.SchoolhouseBingo3.My
+
+''' <summary>
+''' The main window's jobs, each driven through FormWorkspace as a user starts it.
+''' </summary>
+Public Class WorkspaceTests
+
+    Private Shared Function TempFile(ByVal name As String) As String
+        Dim folder As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        Return Path.Combine(folder, name)
+    End Function
+
+    ''' <summary>
+    ''' Start-up reads the settings (theme, save reminder, recent games) and opens the game named on
+    ''' the command line.
+    ''' </summary>
+    <Fact>
+    Public Sub StartUpAppliesSettingsAndOpensCommandLineGame()
+        Ui.Run(Sub()
+                   Dim gamePath As String = TempFile("Antonyms.bng")
+                   Using fs As New FileStream(gamePath, FileMode.Create)
+                       Workspace.NewGame("Antonyms").SaveData(fs)
+                   End Using
+                   Workspace.Close()
+
+                   Dim settings As New ApplicationSettings
+                   settings.SelectedTheme = 7
+                   settings.SaveReminder = 1
+                   settings.WriteProperties()
+                   MyGlobalVariables.OpenWithFilePath = gamePath
+                   Try
+                       Dim ws As FormWorkspace = Workspace.Main()
+                       Assert.Equal(Color.FromArgb(25, 143, 125).ToArgb(), ws.StyleManager1.MetroColorParameters.BaseColor.ToArgb())
+                       Assert.True(ws.TimerSaveReminder.Enabled)
+                       Assert.Equal(5 * 60000, ws.TimerSaveReminder.Interval)
+                       Assert.Equal("Antonyms.bng", ws.TabControlDocuments.SelectedTab.Text)
+                       Assert.Contains(ws.ItemPanelRecent.Items.OfType(Of DevComponents.DotNetBar.ButtonItem)(), Function(item) item.Text = "Antonyms.bng")
+                       Assert.True(Directory.Exists(FileUtilities.AcquireGamesFolder()))
+                   Finally
+                       MyGlobalVariables.OpenWithFilePath = String.Empty
+                       Workspace.Close()
+                   End Try
+               End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' New opens the chosen game in its own tab; Generate is offered for a math game only.
+    ''' </summary>
+    <Fact>
+    Public Sub NewGameOpensInItsOwnTab()
+        Ui.Run(Sub()
+                   Dim ws As FormWorkspace = Workspace.Main()
+                   Dim tabs As Integer = ws.TabControlDocuments.Tabs.Count
+                   Dim game As UGameDoc = Workspace.NewGame("Basic Addition")
+                   Assert.Equal(tabs + 1, ws.TabControlDocuments.Tabs.Count)
+                   Assert.Equal("Basic Addition", ws.TabControlDocuments.SelectedTab.Text)
+                   Assert.Equal(31, game.MyDataView.DataGridView1.Rows.Count)
+                   Assert.True(ws.ButtonItemGenerate.Enabled)
+                   Workspace.NewGame("Antonyms")
+                   Assert.False(ws.ButtonItemGenerate.Enabled)
+               End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Save As names the file and clears the changed mark; a change marks the tab; Open from the
+    ''' recent list selects a game that is already open; a missing recent game is refused and
+    ''' dropped from the list.
+    ''' </summary>
+    <Fact>
+    Public Sub SaveMarksAndOpenFromRecentList()
+        Ui.Run(Sub()
+                   Dim ws As FormWorkspace = Workspace.Main()
+                   Dim game As UGameDoc = Workspace.NewGame("Plurals")
+                   Dim gamePath As String = TempFile("My Plurals.bng")
+                   Ui.AnswerFile(gamePath)
+                   ws.ButtonItemSaveAs.RaiseClick()
+                   Assert.True(File.Exists(gamePath))
+                   Assert.Equal("My Plurals.bng", ws.TabControlDocuments.SelectedTab.Text)
+
+                   game.MyDataView.DataGridView1.Rows(0).Cells("ColumnAnswer").Value = "changed"
+                   Ui.Pump()
+                   Assert.Equal("My Plurals.bng *", ws.TabControlDocuments.SelectedTab.Text)
+                   ws.ButtonItemSave.RaiseClick()
+                   Assert.Equal("My Plurals.bng", ws.TabControlDocuments.SelectedTab.Text)
+                   Assert.Contains("changed", File.ReadAllText(gamePath))
+
+                   ws.TabControlDocuments.SelectedTabIndex = 0
+                   Dim tabs As Integer = ws.TabControlDocuments.Tabs.Count
+                   RecentItem(ws, "My Plurals.bng").RaiseClick()
+                   Assert.Same(game, ws.ActiveGame)
+                   Assert.Equal(tabs, ws.TabControlDocuments.Tabs.Count)
+
+                   File.Move(gamePath, gamePath & ".old")
+                   ws.CloseGame(game)
+                   Dim seen As New List(Of String)
+                   Ui.AnswerMessage("OK", seen)
+                   RecentItem(ws, "My Plurals.bng").RaiseClick()
+                   Assert.Single(seen)
+                   Assert.Null(RecentItem(ws, "My Plurals.bng"))
+                   Assert.True(Ui.AllAnswered())
+               End Sub)
+    End Sub
+
+    Private Shared Function RecentItem(ByVal ws As FormWorkspace, ByVal name As String) As DevComponents.DotNetBar.ButtonItem
+        Return ws.ItemPanelRecent.Items.OfType(Of DevComponents.DotNetBar.ButtonItem)().FirstOrDefault(Function(item) item.Text = name)
+    End Function
+
+    ''' <summary>
+    ''' Closing asks for every changed game: Cancel keeps the program open; otherwise the games
+    ''' close and the settings are written, unless the options dialog's reset blocked them.
+    ''' </summary>
+    <Fact>
+    Public Sub ExitAsksForChangedGamesAndWritesSettings()
+        Ui.Run(Sub()
+                   Workspace.Close()
+                   Dim ws As FormWorkspace = Workspace.Main()
+                   Dim first As UGameDoc = Workspace.NewGame("French")
+                   Dim second As UGameDoc = Workspace.NewGame("Synonyms")
+                   ws.CloseGame(first)
+                   Assert.Same(second, ws.ActiveGame)
+                   second.MyDataView.DataGridView1.Rows(0).Cells("ColumnAnswer").Value = "changed"
+                   Ui.Pump()
+
+                   Ui.AnswerMessage("Cancel")
+                   ws.ButtonItemExit.RaiseClick()
+                   Ui.Pump()
+                   Assert.True(ws.Visible)
+                   Assert.Same(second, ws.ActiveGame)
+
+                   Dim settingsFile As String = FileUtilities.AcquireApplicationDataPath() & "/appsettings.xml"
+                   File.Delete(settingsFile)
+                   ws.AppSettings.ZoomCallSheet = 55
+                   Ui.AnswerMessage("No")
+                   ws.ButtonItemExit.RaiseClick()
+                   Ui.Pump()
+                   Assert.False(ws.Visible)
+                   Assert.Contains("<ZoomCallSheet>55</ZoomCallSheet>", File.ReadAllText(settingsFile))
+
+                   ws = Workspace.Main()
+                   File.Delete(settingsFile)
+                   ws.BlockSaveAppSettings = True
+                   ws.Close()
+                   Ui.Pump()
+                   Assert.False(File.Exists(settingsFile))
+                   Assert.True(Ui.AllAnswered())
+               End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' The commands follow the view: Generate on the data view makes new items; on the card sheet
+    ''' Reshuffle deals new cards, zoom changes and is kept, and the header dialog opens.
+    ''' </summary>
+    <Fact>
+    Public Sub CommandsFollowTheActiveView()
+        Ui.Run(Sub()
+                   Dim ws As FormWorkspace = Workspace.Main()
+                   Dim game As UGameDoc = Workspace.NewGame("Advanced Multiplication")
+                   Dim before As String = ItemsText(game)
+                   ws.ButtonItemGenerate.RaiseClick()
+                   Assert.NotEqual(before, ItemsText(game))
+                   Assert.False(ws.ButtonItemReshuffle.Enabled)
+
+                   game.TabControlViews.SelectedTabIndex = 1
+                   Ui.Pump()
+                   Assert.True(ws.ButtonItemReshuffle.Enabled)
+                   Assert.False(ws.ButtonItemGenerate.Enabled)
+                   Dim cards As String = CardsText(game)
+                   ws.ButtonItemReshuffle.RaiseClick()
+                   Assert.NotEqual(cards, CardsText(game))
+
+                   Dim zoom As Integer = game.MyCardSheetView.MyProperties.Zoom
+                   ws.ButtonItemZoomIn.RaiseClick()
+                   Assert.Equal(zoom + 10, game.MyCardSheetView.MyProperties.Zoom)
+                   Assert.Equal(zoom + 10, ws.AppSettings.ZoomCardSheet)
+                   Assert.Equal("Zoom: " & (zoom + 10) & "%", ws.LabelItemZoom.Text)
+                   ws.ButtonItemZoomPage.RaiseClick()
+                   Assert.Equal(game.MyCardSheetView.CalculateZoom("page"), game.MyCardSheetView.MyProperties.Zoom)
+
+                   Dim opened As New List(Of String)
+                   Ui.Answer(Of FormHeaderFooter)((Sub(header) opened.Add(header.Text)), DialogResult.Cancel)
+                   ws.ButtonItemHeader.RaiseClick()
+                   Assert.Equal({"Header"}, opened)
+                   Assert.True(Ui.AllAnswered())
+               End Sub)
+    End Sub
+
+    Private Shared Function ItemsText(ByVal game As UGameDoc) As String
+        Return String.Join("|", game.MyDataView.DataGridView1.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells("ColumnAnswer").Value)))
+    End Function
+
+    Private Shared Function CardsText(ByVal game As UGameDoc) As String
+        Return String.Join("|", game.MyCardSheetView.Pages.Cast(Of CardPage)().SelectMany(Function(p) p.CardTables.Cast(Of CardTable)()).SelectMany(Function(t) t.Columns.Cast(Of CardTableColumn)()).SelectMany(Function(c) c.Cells.Cast(Of CardTableCell)()).Select(Function(c) c.Answer))
+    End Function
+
+    ''' <summary>
+    ''' Print sends the card and call sheets to the printer chosen in the print dialog (CUPS' PDF
+    ''' printer, which writes ~root/PDF), each card page carrying the evaluation notice.
+    ''' </summary>
+    <Fact>
+    Public Sub PrintSendsCardAndCallSheetsToThePrinter()
+        Dim started As Date = Now.AddSeconds(-1)
+        Ui.Run(Sub()
+                   Dim ws As FormWorkspace = Workspace.Main()
+                   Workspace.NewGame("Periodic Table")
+                   Ui.Answer(Of FormPrintDialog)(Sub(dialog)
+                                                     Assert.Equal("PDF", dialog.ComboBoxCardSheetPrinters.Text)
+                                                     dialog.NumericUpDownCardSheets.Value = 1
+                                                     dialog.NumericUpDownCallSheets.Value = 1
+                                                     dialog.ButtonPrint.PerformClick()
+                                                 End Sub, DialogResult.OK)
+                   ws.ButtonItemPrint.RaiseClick()
+                   Assert.True(Ui.AllAnswered())
+               End Sub)
+        Dim pdfs As String() = {}
+        For i As Integer = 1 To 120
+            If Directory.Exists("/root/PDF") Then pdfs = Directory.GetFiles("/root/PDF", "*.pdf").Where(Function(f) File.GetLastWriteTime(f) >= started).ToArray()
+            If pdfs.Length = 2 Then Exit For
+            Threading.Thread.Sleep(500)
+        Next
+        Assert.Equal(2, pdfs.Length)
+        Threading.Thread.Sleep(1000)
+        Dim texts As String() = pdfs.Select(Function(f) Process.Start(New ProcessStartInfo("pdftotext", """" & f & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd()).ToArray()
+        Assert.Contains(texts, Function(t) t.Contains("SCHOOLHOUSE") AndAlso t.Contains("Helium"))
+        Assert.Contains(texts, Function(t) t.Contains("CALL") AndAlso t.Contains("Hydrogen"))
+    End Sub
+
+    ''' <summary>
+    ''' Preferences apply the theme, save reminder and spelling choices to the open games.
+    ''' </summary>
+    <Fact>
+    Public Sub PreferencesApplyToOpenGames()
+        Ui.Run(Sub()
+                   Dim ws As FormWorkspace = Workspace.Main()
+                   Dim game As UGameDoc = Workspace.NewGame("Alphabet")
+                   Ui.Answer(Of FormOptions)(Sub(options)
+                                                 options.ComboBoxTheme.SelectedIndex = 8
+                                                 options.ComboBoxBackupInterval.SelectedIndex = 3
+                                                 options.ButtonOk.PerformClick()
+                                             End Sub, DialogResult.OK)
+                   ws.ButtonItemOptions.RaiseClick()
+                   Assert.Equal(Color.FromArgb(164, 55, 58).ToArgb(), ws.StyleManager1.MetroColorParameters.BaseColor.ToArgb())
+                   Assert.Equal(ws.MetroCanvasShadeLight, game.MyDataView.DataGridView1.BackgroundColor)
+                   Assert.Equal(15 * 60000, ws.TimerSaveReminder.Interval)
+                   Assert.Equal(3, ws.AppSettings.SaveReminder)
+               End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' The calendar shows this month; the testing dialog places the window for a screen cast and
+    ''' its error reaches the error report.
+    ''' </summary>
+    <Fact>
+    Public Sub CalendarAndTestingDialog()
+        Ui.Run(Sub()
+                   Dim ws As FormWorkspace = Workspace.Main()
+                   Dim month As Date
+                   Ui.Answer(Of FormCalendar)((Sub(calendar) month = Ui.AllControls(calendar).OfType(Of DevComponents.Editors.DateTimeAdv.MonthCalendarAdv)().First().DisplayMonth), DialogResult.OK)
+                   ws.ButtonItemCalendar.RaiseClick()
+                   Assert.Equal(Today.Month, month.Month)
+
+                   Dim reported As Boolean
+                   Ui.Answer(Of FormApplicationTesting)(Sub(testing)
+                                                            testing.CheckBoxPositionApp.Checked = True
+                                                            testing.CheckBoxGenerateError.Checked = True
+                                                        End Sub, DialogResult.OK)
+                   Ui.Answer(Of FormExceptions)((Sub(report) reported = True), DialogResult.Cancel)
+                   ws.ButtonItemTesting.RaiseClick()
+                   Assert.True(reported)
+                   Assert.Equal(New Size(1280, 720), ws.Size)
+                   Assert.True(Ui.AllAnswered())
+               End Sub)
+    End Sub
+
+End Class
