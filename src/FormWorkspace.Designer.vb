@@ -25,6 +25,7 @@ Partial Class FormWorkspace
         Me.components = New System.ComponentModel.Container()
         Me.StyleManager1 = New DevComponents.DotNetBar.StyleManager(Me.components)
         Me.ItemPanelCommands = New DevComponents.DotNetBar.ItemPanel()
+        Me.ItemPanelDataCommands = New DevComponents.DotNetBar.ItemPanel()
         Me.ItemPanelRecent = New DevComponents.DotNetBar.ItemPanel()
         Me.LabelItemRecent = New DevComponents.DotNetBar.LabelItem()
         Me.LabelItemZoom = New DevComponents.DotNetBar.LabelItem()
@@ -49,6 +50,21 @@ Partial Class FormWorkspace
         Me.ButtonItemUpdate = New DevComponents.DotNetBar.ButtonItem()
         Me.ButtonItemHelp = New DevComponents.DotNetBar.ButtonItem()
         Me.ButtonItemExit = New DevComponents.DotNetBar.ButtonItem()
+        Me.ButtonItemSpelling = New DevComponents.DotNetBar.ButtonItem()
+        Me.ButtonItemThesaurus = New DevComponents.DotNetBar.ButtonItem()
+        Me.ButtonItemItemActivation = New DevComponents.DotNetBar.ButtonItem()
+        Me.ButtonItemActivateAll = New DevComponents.DotNetBar.ButtonItem()
+        Me.ButtonItemDeactivateAll = New DevComponents.DotNetBar.ButtonItem()
+        Me.ButtonItemInsertRowAbove = New DevComponents.DotNetBar.ButtonItem()
+        Me.ButtonItemInsertRowBelow = New DevComponents.DotNetBar.ButtonItem()
+        Me.ButtonItemDeleteRow = New DevComponents.DotNetBar.ButtonItem()
+        Me.ButtonItemImportWordList = New DevComponents.DotNetBar.ButtonItem()
+        Me.ButtonItemImportText = New DevComponents.DotNetBar.ButtonItem()
+        Me.ButtonItemSymbols = New DevComponents.DotNetBar.ButtonItem()
+        Me.ButtonItemCopyToClues = New DevComponents.DotNetBar.ButtonItem()
+        Me.ButtonItemCut = New DevComponents.DotNetBar.ButtonItem()
+        Me.ButtonItemCopy = New DevComponents.DotNetBar.ButtonItem()
+        Me.ButtonItemPaste = New DevComponents.DotNetBar.ButtonItem()
         Me.TabControlDocuments = New DevComponents.DotNetBar.SuperTabControl()
         Me.TabControlPanelStart = New DevComponents.DotNetBar.SuperTabControlPanel()
         Me.TabItemStart = New DevComponents.DotNetBar.SuperTabItem()
@@ -69,6 +85,19 @@ Partial Class FormWorkspace
         Me.ItemPanelCommands.Size = New System.Drawing.Size(1184, 60)
         Me.ItemPanelCommands.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         Me.ItemPanelCommands.TabIndex = 0
+        '
+        'ItemPanelDataCommands
+        '
+        Me.ItemPanelDataCommands.BackgroundStyle.Class = "ItemPanel"
+        Me.ItemPanelDataCommands.BackgroundStyle.CornerType = DevComponents.DotNetBar.eCornerType.Square
+        Me.ItemPanelDataCommands.Dock = System.Windows.Forms.DockStyle.Top
+        Me.ItemPanelDataCommands.Items.AddRange(New DevComponents.DotNetBar.BaseItem() {Me.ButtonItemSpelling, Me.ButtonItemThesaurus, Me.ButtonItemItemActivation, Me.ButtonItemActivateAll, Me.ButtonItemDeactivateAll, Me.ButtonItemInsertRowAbove, Me.ButtonItemInsertRowBelow, Me.ButtonItemDeleteRow, Me.ButtonItemImportWordList, Me.ButtonItemImportText, Me.ButtonItemSymbols, Me.ButtonItemCopyToClues, Me.ButtonItemCut, Me.ButtonItemCopy, Me.ButtonItemPaste})
+        Me.ItemPanelDataCommands.LayoutOrientation = DevComponents.DotNetBar.eOrientation.Horizontal
+        Me.ItemPanelDataCommands.Location = New System.Drawing.Point(0, 60)
+        Me.ItemPanelDataCommands.Name = "ItemPanelDataCommands"
+        Me.ItemPanelDataCommands.Size = New System.Drawing.Size(1184, 60)
+        Me.ItemPanelDataCommands.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
+        Me.ItemPanelDataCommands.TabIndex = 3
         '
         'ItemPanelRecent
         '
@@ -198,6 +227,81 @@ Partial Class FormWorkspace
         Me.ButtonItemExit.Name = "ButtonItemExit"
         Me.ButtonItemExit.Text = "E&xit"
         '
+        'ButtonItemSpelling
+        '
+        Me.ButtonItemSpelling.Name = "ButtonItemSpelling"
+        Me.ButtonItemSpelling.Text = "Spelling"
+        '
+        'ButtonItemThesaurus
+        '
+        Me.ButtonItemThesaurus.Name = "ButtonItemThesaurus"
+        Me.ButtonItemThesaurus.Text = "Thesaurus"
+        '
+        'ButtonItemItemActivation
+        '
+        Me.ButtonItemItemActivation.Name = "ButtonItemItemActivation"
+        Me.ButtonItemItemActivation.Text = "Select Active Items"
+        '
+        'ButtonItemActivateAll
+        '
+        Me.ButtonItemActivateAll.Name = "ButtonItemActivateAll"
+        Me.ButtonItemActivateAll.Text = "Activate All"
+        '
+        'ButtonItemDeactivateAll
+        '
+        Me.ButtonItemDeactivateAll.Name = "ButtonItemDeactivateAll"
+        Me.ButtonItemDeactivateAll.Text = "Deactivate All"
+        '
+        'ButtonItemInsertRowAbove
+        '
+        Me.ButtonItemInsertRowAbove.Name = "ButtonItemInsertRowAbove"
+        Me.ButtonItemInsertRowAbove.Text = "Insert Row Above"
+        '
+        'ButtonItemInsertRowBelow
+        '
+        Me.ButtonItemInsertRowBelow.Name = "ButtonItemInsertRowBelow"
+        Me.ButtonItemInsertRowBelow.Text = "Insert Row Below"
+        '
+        'ButtonItemDeleteRow
+        '
+        Me.ButtonItemDeleteRow.Name = "ButtonItemDeleteRow"
+        Me.ButtonItemDeleteRow.Text = "Delete Row"
+        '
+        'ButtonItemImportWordList
+        '
+        Me.ButtonItemImportWordList.Name = "ButtonItemImportWordList"
+        Me.ButtonItemImportWordList.Text = "Import Word List"
+        '
+        'ButtonItemImportText
+        '
+        Me.ButtonItemImportText.Name = "ButtonItemImportText"
+        Me.ButtonItemImportText.Text = "Import Text"
+        '
+        'ButtonItemSymbols
+        '
+        Me.ButtonItemSymbols.Name = "ButtonItemSymbols"
+        Me.ButtonItemSymbols.Text = "Symbols"
+        '
+        'ButtonItemCopyToClues
+        '
+        Me.ButtonItemCopyToClues.Name = "ButtonItemCopyToClues"
+        Me.ButtonItemCopyToClues.Text = "Copy Answers to Clues"
+        '
+        'ButtonItemCut
+        '
+        Me.ButtonItemCut.Name = "ButtonItemCut"
+        Me.ButtonItemCut.Text = "Cut"
+        '
+        'ButtonItemCopy
+        '
+        Me.ButtonItemCopy.Name = "ButtonItemCopy"
+        Me.ButtonItemCopy.Text = "Copy"
+        '
+        'ButtonItemPaste
+        '
+        Me.ButtonItemPaste.Name = "ButtonItemPaste"
+        Me.ButtonItemPaste.Text = "Paste"
+        '
         'TabControlDocuments
         '
         Me.TabControlDocuments.Controls.Add(Me.TabControlPanelStart)
@@ -234,6 +338,7 @@ Partial Class FormWorkspace
         Me.ClientSize = New System.Drawing.Size(1184, 761)
         Me.Controls.Add(Me.TabControlDocuments)
         Me.Controls.Add(Me.ItemPanelRecent)
+        Me.Controls.Add(Me.ItemPanelDataCommands)
         Me.Controls.Add(Me.ItemPanelCommands)
         Me.KeyPreview = True
         Me.Name = "FormWorkspace"
@@ -247,6 +352,7 @@ Partial Class FormWorkspace
 
     Friend WithEvents StyleManager1 As DevComponents.DotNetBar.StyleManager
     Friend WithEvents ItemPanelCommands As DevComponents.DotNetBar.ItemPanel
+    Friend WithEvents ItemPanelDataCommands As DevComponents.DotNetBar.ItemPanel
     Friend WithEvents ItemPanelRecent As DevComponents.DotNetBar.ItemPanel
     Friend WithEvents LabelItemRecent As DevComponents.DotNetBar.LabelItem
     Friend WithEvents LabelItemZoom As DevComponents.DotNetBar.LabelItem
@@ -271,6 +377,21 @@ Partial Class FormWorkspace
     Friend WithEvents ButtonItemUpdate As DevComponents.DotNetBar.ButtonItem
     Friend WithEvents ButtonItemHelp As DevComponents.DotNetBar.ButtonItem
     Friend WithEvents ButtonItemExit As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItemSpelling As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItemThesaurus As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItemItemActivation As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItemActivateAll As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItemDeactivateAll As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItemInsertRowAbove As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItemInsertRowBelow As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItemDeleteRow As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItemImportWordList As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItemImportText As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItemSymbols As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItemCopyToClues As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItemCut As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItemCopy As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItemPaste As DevComponents.DotNetBar.ButtonItem
     Friend WithEvents TabControlDocuments As DevComponents.DotNetBar.SuperTabControl
     Friend WithEvents TabControlPanelStart As DevComponents.DotNetBar.SuperTabControlPanel
     Friend WithEvents TabItemStart As DevComponents.DotNetBar.SuperTabItem

@@ -351,10 +351,30 @@ Public Class FormWorkspace
             item.Enabled = isSheet
         Next
         LabelItemZoom.Visible = isSheet
+        BindDataCommands(If(isGame AndAlso Not isSheet, doc.MyDataView, Nothing))
         If isSheet Then
             If doc.CurrentView = "Card Sheet View" Then UpdateCardSheetZoom(doc.MyCardSheetView.MyProperties.Zoom) Else UpdateCallSheetZoom(doc.MyCallSheetView.MyProperties.Zoom)
         End If
         ItemPanelCommands.Refresh()
+    End Sub
+
+    ''' <summary>
+    ''' The data command bar shows while a data view is active and runs that view's commands;
+    ''' each item follows its command's Enabled.
+    ''' </summary>
+    Private Sub BindDataCommands(ByVal view As UDataView)
+        Dim items As ButtonItem() = {ButtonItemSpelling, ButtonItemThesaurus, ButtonItemItemActivation, ButtonItemActivateAll, _
+            ButtonItemDeactivateAll, ButtonItemInsertRowAbove, ButtonItemInsertRowBelow, ButtonItemDeleteRow, ButtonItemImportWordList, _
+            ButtonItemImportText, ButtonItemSymbols, ButtonItemCopyToClues, ButtonItemCut, ButtonItemCopy, ButtonItemPaste}
+        Dim commands As Command() = If(view Is Nothing, Nothing, {view.CommandSpelling, view.CommandThesaurus, _
+            view.CommandItemActivation, view.CommandActivateAll, view.CommandDeactivateAll, view.CommandInsertRowAbove, _
+            view.CommandInsertRowBelow, view.CommandDeleteRow, view.CommandImportVocabList, view.CommandImportText, _
+            view.CommandQuickSymbols, view.CommandCopyAnswersToClues, view.CommandCut, view.CommandCopy, view.CommandPaste})
+        For i As Integer = 0 To items.Length - 1
+            items(i).Command = If(commands Is Nothing, Nothing, commands(i))
+            If commands Is Nothing Then items(i).Enabled = False
+        Next
+        ItemPanelDataCommands.Visible = view IsNot Nothing
     End Sub
 
     Public Sub UpdateCardSheetZoom(ByVal zoom As Integer)

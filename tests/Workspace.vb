@@ -27,12 +27,26 @@ Friend Module Workspace
     Public Sub Close()
         Dim ws As FormWorkspace = ProgramForms.Forms.FormWorkspace
         If Not ws.Visible Then Return
+        For Each tab As DevComponents.DotNetBar.SuperTabItem In ws.TabControlDocuments.Tabs
+            For Each game As UGameDoc In tab.AttachedControl.Controls.OfType(Of UGameDoc)()
+                KeepOptions(game)
+            Next
+        Next
         For i As Integer = 1 To 10
             Ui.AnswerMessage("No")
         Next
         ws.Close()
         Ui.Pump()
         Ui.AllAnswered()
+    End Sub
+
+    ''' <summary>
+    ''' Keeps a test's option changes out of the saved default options when the game closes.
+    ''' </summary>
+    Public Sub KeepOptions(ByVal game As UGameDoc)
+        game.MyDataView.CheckBoxItemSaveOptions.Checked = False
+        game.MyCardSheetView.CheckBoxItemSaveOptions.Checked = False
+        game.MyCallSheetView.CheckBoxItemSaveOptions.Checked = False
     End Sub
 
     ''' <summary>

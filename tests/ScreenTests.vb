@@ -1,0 +1,60 @@
+''' <summary>
+''' What the screens rest on from the DotNetBar stand-in: a game's view tabs and the data view's
+''' commands run from their items.
+''' </summary>
+Public Class ScreenTests
+
+    Private Shared Function ActiveFlags(ByVal game As UGameDoc) As Boolean()
+        Return game.MyDataView.DataGridView1.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow) _
+            .Select(Function(r) CBool(r.Cells("ColumnActive").Value)).ToArray()
+    End Function
+
+    ''' <summary>
+    ''' The main window's data command items run the active data view's commands, and follow
+    ''' whether a data view is shown.
+    ''' </summary>
+    <Fact>
+    Public Sub DataCommandItemsRunTheDataViewsHandlers()
+        Ui.Run(Sub()
+                   Dim ws As FormWorkspace = Workspace.Main()
+                   Dim game As UGameDoc = Workspace.NewGame("Rhyming Words")
+                   ws.ButtonItemDeactivateAll.RaiseClick()
+                   Assert.All(ActiveFlags(game), Sub(active) Assert.False(active))
+                   ws.ButtonItemActivateAll.RaiseClick()
+                   Assert.All(ActiveFlags(game), Sub(active) Assert.True(active))
+
+                   game.TabControlViews.SelectedTabIndex = 1
+                   Ui.Pump()
+                   Assert.False(ws.ItemPanelDataCommands.Visible)
+                   Assert.False(ws.ButtonItemActivateAll.Enabled)
+               End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Selecting the Card Sheet View tab after the data changed rebuilds the cards through
+    ''' UGameDoc's SelectedTabChanging handler, from the active items only.
+    ''' </summary>
+    <Fact>
+    Public Sub SelectingTheCardSheetTabBuildsTheCards()
+        Ui.Run(Sub()
+                   Dim ws As FormWorkspace = Workspace.Main()
+                   Dim game As UGameDoc = Workspace.NewGame("Phonetic Alphabet")
+                   Dim grid As DataGridView = game.MyDataView.DataGridView1
+                   For i As Integer = 0 To grid.Rows.Count - 2
+                       grid.Rows(i).Cells("ColumnActive").Value = i < 24
+                   Next
+                   Assert.True(game.MyDataView.CardSheetMustRedraw)
+                   game.TabControlViews.SelectedTabIndex = 1
+                   Ui.Pump()
+                   Assert.Equal("Card Sheet View", game.CurrentView)
+                   Assert.False(game.MyDataView.CardSheetMustRedraw)
+                   Dim active As New HashSet(Of String)(grid.Rows.Cast(Of DataGridViewRow)().Take(24).Select(Function(r) CStr(r.Cells("ColumnAnswer").Value)))
+                   Dim dealt As List(Of String) = game.MyCardSheetView.Pages.Cast(Of CardPage)().SelectMany(Function(p) p.CardTables.Cast(Of CardTable)()) _
+                       .SelectMany(Function(t) t.Columns.Cast(Of CardTableColumn)()).SelectMany(Function(c) c.Cells.Cast(Of CardTableCell)()) _
+                       .Where(Function(c) Not c.FreeCell AndAlso c.Answer <> String.Empty).Select(Function(c) c.Answer).ToList()
+                   Assert.NotEmpty(dealt)
+                   Assert.All(dealt, Sub(answer) Assert.Contains(answer, active))
+               End Sub)
+    End Sub
+
+End Class
