@@ -1,7 +1,7 @@
 Imports System.IO
 Imports Keyoti.RapidSpell
 
-''' <summary>
+    ''' <summary>
 ''' The spelling check of the word lists: which dictionary is used (the Hunspell dictionaries in
 ''' DictionaryFolder, named as AppSettings.SpellingDictionaryName names them), the lists shared by
 ''' every spelling dialog (Ignore All, Change All), and the check of one text through FormSpellCheck.
@@ -15,8 +15,8 @@ Public Module SpellingUtilities
     Public Const DefaultDictionaryName As String = "English (U.S.)"
 
     ' The dictionaries on offer: the name shown and its Hunspell file name (language_COUNTRY).
-    Private ReadOnly DictionaryNames As String() = {"English (U.S.)", "English (U.K.)", "English (Canada)", "English (Australia)", "French", "German", "Spanish"}
-    Private ReadOnly DictionaryFiles As String() = {"en_US", "en_GB", "en_CA", "en_AU", "fr_FR", "de_DE", "es_ES"}
+    Private ReadOnly DictionaryNames As String() = {"English (U.S.)", "English (U.K.)"}
+    Private ReadOnly DictionaryFiles As String() = {"en_US", "en_GB"}
 
     ''' <summary>
     ''' Words the user chose Ignore All for, for the rest of the session.
@@ -75,17 +75,11 @@ Public Module SpellingUtilities
         Return Path.Combine(DictionaryFolder, DictionaryFiles(Array.IndexOf(DictionaryNames, dictionaryName)) & ".dic")
     End Function
 
+    ''' <summary>
+    ''' Every dictionary on offer is an English one.
+    ''' </summary>
     Public Function GetLanguageParser(ByVal dictionaryName As String) As Keyoti.RapidSpell.LanguageType
-        Select Case Path.GetFileName(GetDictionaryFilePath(dictionaryName)).Substring(0, 2)
-            Case "fr"
-                Return Keyoti.RapidSpell.LanguageType.French
-            Case "de"
-                Return Keyoti.RapidSpell.LanguageType.German
-            Case "es"
-                Return Keyoti.RapidSpell.LanguageType.Spanish
-            Case Else
-                Return Keyoti.RapidSpell.LanguageType.English
-        End Select
+        Return Keyoti.RapidSpell.LanguageType.English
     End Function
 
     ''' <summary>

@@ -140,19 +140,21 @@ Public Class SpellingTests
     <Fact>
     Public Sub OptionsTurnOnCheckAsYouTypeWithTheChosenDictionary()
         Const UsDictionary As String = "/usr/share/hunspell/en_US.dic"
+        Const UkDictionary As String = "/usr/share/hunspell/en_GB.dic"
         Dim offered As String = Nothing
         Ui.Run(Sub()
                    Dim ws As FormWorkspace = Workspace.Main()
-                   Dim doc As UGameDoc = NewWordList("gerbil", "the wrold map")
+                   Dim doc As UGameDoc = NewWordList("gerbil", "the colour wrold map")
                    Dim grid As DataGridView = doc.MyDataView.DataGridView1
                    Dim cell = CType(grid.Rows(0).Cells(4), AYTDataGridViewTextBoxCell)
                    Assert.Empty(cell.MarkedWords)
 
                    ws.AppSettings.SpellingDictionaryName = "Klingon"
                    Assert.Equal(UsDictionary, SpellingUtilities.DictionaryFilePath)
-                   Assert.Equal({"English (U.S.)"}, SpellingUtilities.GetAvailableSpellCheckDictionaries().Cast(Of String))
+                   Assert.Equal({"English (U.S.)", "English (U.K.)"}, SpellingUtilities.GetAvailableSpellCheckDictionaries().Cast(Of String))
                    Ui.Answer(Of FormOptions)(Sub(o)
                                                  offered = o.ComboBoxDictionaries.Text
+                                                 o.ComboBoxDictionaries.Text = "English (U.K.)"
                                                  o.CheckBoxAutoCheck.Checked = True
                                                  o.ButtonOk.PerformClick()
                                              End Sub, DialogResult.OK)
@@ -160,26 +162,27 @@ Public Class SpellingTests
                    ws.AppSettings.ClipartFolder = IO.Path.GetTempPath() ' Options warn when there is no clipart folder
                    ws.ShowPreferences()
                    ws.AppSettings.ClipartFolder = clipart
-                   Assert.Equal("English (U.S.)", ws.AppSettings.SpellingDictionaryName)
-                   Assert.Equal(UsDictionary, doc.MyDataView.RapidSpellAsYouType1.DictFilePath)
+                   Assert.Equal("English (U.K.)", ws.AppSettings.SpellingDictionaryName)
+                   Assert.Equal(UkDictionary, doc.MyDataView.RapidSpellAsYouType1.DictFilePath)
                    Assert.Equal({"wrold"}, cell.MarkedWords.Select(Function(w) w.GetWord))
                    Assert.Empty(CType(grid.Rows(0).Cells(2), AYTDataGridViewTextBoxCell).MarkedWords)
 
                    grid.CurrentCell = cell
                    grid.BeginEdit(True)
                    Dim box = CType(grid.EditingControl, AYTTextEditingControl)
-                   box.SelectionStart = 6
+                   box.SelectionStart = 13
                    Assert.Equal({"wrold"}, box.MarkedWords.Select(Function(w) w.GetWord))
                    doc.MyDataView.ContextMenuStripTextItemSetup(doc.MyDataView.ContextMenuStripText)
                    Dim autoCorrect = doc.MyDataView.ContextMenuStripText.Items.OfType(Of ToolStripMenuItem).Single(Function(m) m.Text = "Auto Correct")
                    autoCorrect.DropDownItems.Cast(Of ToolStripItem).First(Function(m) m.Text = "world").PerformClick()
-                   Assert.Equal("the world map", box.Text)
+                   Assert.Equal("the colour world map", box.Text)
                    Assert.Empty(box.MarkedWords)
                    grid.EndEdit()
 
                    ws.AppSettings.AutoSpellCheck = False
                    doc.ChangeAutoSpellCheck(False)
                    Assert.Empty(cell.MarkedWords)
+                   ws.AppSettings.SpellingDictionaryName = "English (U.S.)"
                    Close(doc)
                End Sub)
         Assert.Equal("English (U.S.)", offered)

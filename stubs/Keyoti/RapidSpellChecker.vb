@@ -13,9 +13,6 @@ Namespace Keyoti.RapidSpell
     ''' </summary>
     Public Enum LanguageType
         English
-        French
-        German
-        Spanish
     End Enum
 
     Public Enum SuggestionsMethodType
