@@ -82,7 +82,7 @@ Partial Class FormWorkspace
         Me.ItemPanelCommands.LayoutOrientation = DevComponents.DotNetBar.eOrientation.Horizontal
         Me.ItemPanelCommands.Location = New System.Drawing.Point(0, 0)
         Me.ItemPanelCommands.Name = "ItemPanelCommands"
-        Me.ItemPanelCommands.Size = New System.Drawing.Size(1184, 60)
+        Me.ItemPanelCommands.Size = New System.Drawing.Size(1184, 90)
         Me.ItemPanelCommands.Style = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         Me.ItemPanelCommands.TabIndex = 0
         '
