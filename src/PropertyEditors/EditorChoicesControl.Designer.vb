@@ -1,7 +1,7 @@
 Namespace PropertyEditors
 
     <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-    Partial Class EditorDecimalsControl
+    Partial Class EditorChoicesControl
         Inherits System.Windows.Forms.UserControl
 
         'UserControl overrides dispose to clean up the component list.
@@ -36,7 +36,7 @@ Namespace PropertyEditors
             Me.checkList.IntegralHeight = False
             Me.checkList.Location = New System.Drawing.Point(2, 2)
             Me.checkList.Name = "checkList"
-            Me.checkList.Size = New System.Drawing.Size(171, 149)
+            Me.checkList.Size = New System.Drawing.Size(146, 149)
             Me.checkList.TabIndex = 0
             '
             'ButtonOk
@@ -44,21 +44,21 @@ Namespace PropertyEditors
             Me.ButtonOk.Dock = System.Windows.Forms.DockStyle.Bottom
             Me.ButtonOk.Location = New System.Drawing.Point(2, 151)
             Me.ButtonOk.Name = "ButtonOk"
-            Me.ButtonOk.Size = New System.Drawing.Size(171, 27)
+            Me.ButtonOk.Size = New System.Drawing.Size(146, 27)
             Me.ButtonOk.TabIndex = 1
             Me.ButtonOk.Text = "OK"
             Me.ButtonOk.UseVisualStyleBackColor = True
             '
-            'EditorDecimalsControl
+            'EditorChoicesControl
             '
             Me.AutoScaleDimensions = New System.Drawing.SizeF(96.0!, 96.0!)
             Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Dpi
             Me.Controls.Add(Me.checkList)
             Me.Controls.Add(Me.ButtonOk)
             Me.Font = New System.Drawing.Font("Segoe UI", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-            Me.Name = "EditorDecimalsControl"
+            Me.Name = "EditorChoicesControl"
             Me.Padding = New System.Windows.Forms.Padding(2)
-            Me.Size = New System.Drawing.Size(175, 180)
+            Me.Size = New System.Drawing.Size(150, 180)
             Me.ResumeLayout(False)
 
         End Sub
