@@ -86,10 +86,6 @@ Public Class DataDialogTests
                    grid.EditingControl.Text = "apple"
                    grid.NotifyCurrentCellDirty(True)
                    grid.EndEdit()
-                   ' Mono's grid raises no RowsAdded for a row the user adds, so the row gets here what
-                   ' UDataView.DataGridView1_RowsAdded gives it under .NET.
-                   grid.Rows(0).Cells(1).Value = True
-                   grid.Rows(0).Cells(5).Value = "Any"
                    doc.MyCardSheetView.MyProperties.CardItems.VisibleElements = Enumerations.VisibleElementEnumeration.Pictures
                    Dim edits As New List(Of Action(Of FormPictureEditor)) From {
                        Sub(editor) editor.LoadImageFile(png),

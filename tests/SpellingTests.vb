@@ -78,8 +78,7 @@ Public Class SpellingTests
                    AnswerSpelling(seen, "ButtonAdd")
                    Ui.AnswerMessage("OK", seen)
                    doc.MyDataView.DataGridView1.CurrentCell = doc.MyDataView.DataGridView1.Rows(0).Cells(2)
-                   ' What the Spelling command runs (under Mono the command stays off after rows are typed in).
-                   doc.MyDataView.CheckGridSpelling()
+                   Workspace.Main().ButtonItemSpelling.RaiseClick()
                    texts = GridTexts(doc.MyDataView)
                    Close(doc)
                End Sub)

@@ -198,6 +198,26 @@ Namespace DevComponents.DotNetBar.Controls
         Inherits DataGridView
 
         Public Property SelectAllSignVisible As Boolean = True
+
+        Private Shared ReadOnly OnMono As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing
+
+        ''' <summary>
+        ''' When the user starts a row in the new row, .NET adds the next new row and raises RowsAdded
+        ''' for it; Mono adds it without that event, so it is raised here.
+        ''' </summary>
+        Protected Overrides Sub OnUserAddedRow(ByVal e As DataGridViewRowEventArgs)
+            If OnMono Then OnRowsAdded(New DataGridViewRowsAddedEventArgs(e.Row.Index, 1))
+            MyBase.OnUserAddedRow(e)
+        End Sub
+
+        ''' <summary>
+        ''' Mono keeps a value set in the new row hidden until the row is started, so a change there
+        ''' is not reported until then (.NET shows it at once).
+        ''' </summary>
+        Protected Overrides Sub OnCellValueChanged(ByVal e As DataGridViewCellEventArgs)
+            If OnMono AndAlso e.RowIndex = NewRowIndex Then Return
+            MyBase.OnCellValueChanged(e)
+        End Sub
     End Class
 
     ''' <summary>
