@@ -64,6 +64,15 @@ Friend Module Workspace
         Return ws.ActiveGame
     End Function
 
+    ''' <summary>
+    ''' A path for the named file in a new folder of its own under the temp folder.
+    ''' </summary>
+    Public Function TempFile(ByVal name As String) As String
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(folder)
+        Return IO.Path.Combine(folder, name)
+    End Function
+
     Private Function AllNodes(ByVal nodes As TreeNodeCollection) As IEnumerable(Of TreeNode)
         Return nodes.Cast(Of TreeNode)().SelectMany(Function(n) {n}.Concat(AllNodes(n.Nodes)))
     End Function

@@ -6,12 +6,6 @@ Imports ZallaLor.SchoolhouseBingo3.My
 ''' </summary>
 Public Class WorkspaceTests
 
-    Private Shared Function TempFile(ByVal name As String) As String
-        Dim folder As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(folder)
-        Return Path.Combine(folder, name)
-    End Function
-
     ''' <summary>
     ''' Start-up reads the settings (theme, save reminder, recent games) and opens the game named on
     ''' the command line.
@@ -19,7 +13,7 @@ Public Class WorkspaceTests
     <Fact>
     Public Sub StartUpAppliesSettingsAndOpensCommandLineGame()
         Ui.Run(Sub()
-                   Dim gamePath As String = TempFile("Antonyms.bng")
+                   Dim gamePath As String = Workspace.TempFile("Antonyms.bng")
                    Using fs As New FileStream(gamePath, FileMode.Create)
                        Workspace.NewGame("Antonyms").SaveData(fs)
                    End Using
@@ -73,7 +67,7 @@ Public Class WorkspaceTests
         Ui.Run(Sub()
                    Dim ws As FormWorkspace = Workspace.Main()
                    Dim game As UGameDoc = Workspace.NewGame("Plurals")
-                   Dim gamePath As String = TempFile("My Plurals.bng")
+                   Dim gamePath As String = Workspace.TempFile("My Plurals.bng")
                    Ui.AnswerFile(gamePath)
                    ws.ButtonItemSaveAs.RaiseClick()
                    Assert.True(File.Exists(gamePath))
