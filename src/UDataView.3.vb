@@ -149,10 +149,11 @@ Partial Public Class UDataView
         If DataGridView1.SelectedRows.Count > 0 Then
             m_blockControlEvents = True
             ' The insert raises RowsAdded while the flag is set, so that handler does nothing.
-            ' Colouring, DataChanged and renumbering are done here instead.
+            ' Column default, colouring, DataChanged and renumbering are done here instead.
             DataGridView1.Rows.Insert(DataGridView1.SelectedRows(0).Index)
             ' The selected row moves down one after the insert, so Index - 1 is the inserted row.
             ' Selecting row 4 inserts at 4, and the selection is then at 5.
+            DataGridView1.Rows(DataGridView1.SelectedRows(0).Index - 1).Cells(5).Value = "Any"
             UpdateRowActiveForeColor(False, DataGridView1.SelectedRows(0).Index - 1)
             DataChanged()
             UpdateIndexing()
@@ -166,6 +167,7 @@ Partial Public Class UDataView
             ' Rows cannot be inserted after the new row, so that case only shows a message.
             If Not DataGridView1.SelectedRows(0).IsNewRow() Then
                 DataGridView1.Rows.Insert(DataGridView1.SelectedRows(0).Index + 1)
+                DataGridView1.Rows(DataGridView1.SelectedRows(0).Index + 1).Cells(5).Value = "Any"
                 UpdateRowActiveForeColor(False, DataGridView1.SelectedRows(0).Index + 1)
                 DataChanged()
                 UpdateIndexing()

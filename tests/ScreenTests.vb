@@ -57,4 +57,36 @@ Public Class ScreenTests
                End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Rows made by Insert Row Above and Insert Row Below, filled and ticked, go on the cards
+    ''' (each gets the Column "Any" that the cards need).
+    ''' </summary>
+    <Fact>
+    Public Sub InsertedRowsGoOnTheCards()
+        Ui.Run(Sub()
+                   Dim ws As FormWorkspace = Workspace.Main()
+                   Dim game As UGameDoc = Workspace.NewGame("Phonetic Alphabet")
+                   Dim grid As DataGridView = game.MyDataView.DataGridView1
+                   For i As Integer = 0 To grid.Rows.Count - 2
+                       grid.Rows(i).Cells("ColumnActive").Value = i < 22
+                   Next
+                   For Each insert In {Tuple.Create(ws.ButtonItemInsertRowAbove, 1, 1, "vimbal"), Tuple.Create(ws.ButtonItemInsertRowBelow, 3, 4, "wexlor")}
+                       grid.Rows(insert.Item2).Selected = True
+                       insert.Item1.RaiseClick()
+                       grid.CurrentCell = grid.Rows(insert.Item3).Cells(2)
+                       grid.BeginEdit(True)
+                       grid.EditingControl.Text = insert.Item4
+                       grid.EndEdit()
+                       grid.Rows(insert.Item3).Cells("ColumnActive").Value = True
+                   Next
+                   Assert.Equal(29, grid.Rows.Count)
+                   game.TabControlViews.SelectedTabIndex = 1
+                   Ui.Pump()
+                   Dim answers = game.MyCardSheetView.Pages.Cast(Of CardPage)().SelectMany(Function(p) p.CardTables.Cast(Of CardTable)()) _
+                       .SelectMany(Function(t) t.Columns.Cast(Of CardTableColumn)()).SelectMany(Function(c) c.Cells.Cast(Of CardTableCell)()).Select(Function(c) c.Answer).ToList()
+                   Assert.Contains("vimbal", answers)
+                   Assert.Contains("wexlor", answers)
+               End Sub)
+    End Sub
+
 End Class
