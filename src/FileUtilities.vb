@@ -30,7 +30,7 @@ Friend Module FileUtilities
         End Try
 
         ' Create the Schoolhouse Technologies folder if it does not exists:
-        documentsPath = systemDocumentsPath & "\Schoolhouse Technologies"
+        documentsPath = systemDocumentsPath & Path.DirectorySeparatorChar & "Schoolhouse Technologies"
         If Directory.Exists(documentsPath) = False Then
             ' Create the folder:
             Dim createErrorMessage As String = CreateDirectory(documentsPath)
@@ -54,7 +54,7 @@ Friend Module FileUtilities
         schoolhouseBingoFolder = FormWorkspace.AppSettings.BingoFolder
         If schoolhouseBingoFolder = String.Empty Then
             schoolhouseBingoFolder = AcquireZallaLornologiesDocumentsPath() & _
-                "\Schoolhouse Bingo"
+                Path.DirectorySeparatorChar & "Schoolhouse Bingo"
         End If
 
         ' Check that the folder does exists:
@@ -84,11 +84,11 @@ Friend Module FileUtilities
         If gamesFolder = String.Empty Then
             ' Get the schoolhouse bingo folder:
             gamesFolder = AcquireSchoolhouseBingoFolder()
-            ' Returning here keeps "\Games" from being appended to an empty path.
+            ' Returning here keeps the Games folder from being appended to an empty path.
             If gamesFolder = String.Empty Then
                 Return String.Empty
             End If
-            gamesFolder &= "\Games"
+            gamesFolder &= Path.DirectorySeparatorChar & "Games"
         End If
 
         ' Check that the folder does exists:

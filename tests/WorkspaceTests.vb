@@ -97,6 +97,26 @@ Public Class WorkspaceTests
                End Sub)
     End Sub
 
+    ''' <summary>
+    ''' A game saved by name in the games folder that the Save dialog opens in, then opened by the
+    ''' file's plain path, is one recent game with one tab.
+    ''' </summary>
+    <Fact>
+    Public Sub GameSavedInGamesFolderOpensAsTheSameFile()
+        Ui.Run(Sub()
+                   Dim ws As FormWorkspace = Workspace.Main()
+                   Dim game As UGameDoc = Workspace.NewGame("Antonyms")
+                   Dim name As String = Guid.NewGuid().ToString("N") & ".bng"
+                   Ui.AnswerFile(name)
+                   ws.ButtonItemSaveAs.RaiseClick()
+                   Dim tabs As Integer = ws.TabControlDocuments.Tabs.Count
+                   ws.OpenGame(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "Schoolhouse Technologies", "Schoolhouse Bingo", "Games", name))
+                   Assert.Same(game, ws.ActiveGame)
+                   Assert.Equal(tabs, ws.TabControlDocuments.Tabs.Count)
+                   Assert.Single(ws.ItemPanelRecent.Items.OfType(Of DevComponents.DotNetBar.ButtonItem)().Where(Function(item) item.Text = name))
+               End Sub)
+    End Sub
+
     Private Shared Function RecentItem(ByVal ws As FormWorkspace, ByVal name As String) As DevComponents.DotNetBar.ButtonItem
         Return ws.ItemPanelRecent.Items.OfType(Of DevComponents.DotNetBar.ButtonItem)().FirstOrDefault(Function(item) item.Text = name)
     End Function
