@@ -209,7 +209,7 @@ Public Class FormWorkspace
             Return
         End If
         If FileUtilities.IsCompatibleDocumentFile(path) = 0 Then
-            Utilities.ShowWarningMessage(My.Resources.MessageXMLWarning & " " & path)
+            Utilities.ShowWarningMessage("The file could not be read. It is not a valid bingo file or it is damaged. " & path)
             Return
         End If
         Dim versionInfo As FileVersionInfo = FileUtilities.GetFileVersionInfo(path)
