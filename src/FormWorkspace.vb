@@ -451,11 +451,7 @@ Public Class FormWorkspace
     Private Sub ButtonItemPageSetup_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ButtonItemPageSetup.Click
         Dim doc As UGameDoc = ActiveGame
         If doc Is Nothing Then Return
-        If doc.CurrentView = "Card Sheet View" Then
-            If doc.MyCardSheetView.PageSetup() = DialogResult.OK Then doc.MyCardSheetView.ProcessPageSetup()
-        ElseIf doc.MyCallSheetView.PageSetup() = DialogResult.OK Then
-            doc.MyCallSheetView.ProcessPageSetup()
-        End If
+        If doc.CurrentView = "Card Sheet View" Then doc.MyCardSheetView.ProcessPageSetup() Else doc.MyCallSheetView.ProcessPageSetup()
     End Sub
 
     Private Sub ZoomItems_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ButtonItemZoomPage.Click, ButtonItemZoomWidth.Click, ButtonItemZoomIn.Click, ButtonItemZoomOut.Click

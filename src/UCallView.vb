@@ -817,8 +817,8 @@ Public Class UCallView
             ' Get user locale (regional and language options) in order to find out the
             ' measument system used. If metric system is used the initial page settings
             ' must be modified.
-            If RegionInfo.CurrentRegion.IsMetric Then
-                ' On metric locales the margins are converted before the dialog opens. On cancel
+            If RegionInfo.CurrentRegion.IsMetric AndAlso Type.GetType("Mono.Runtime") Is Nothing Then
+                ' On metric locales under .NET the margins are converted before the dialog opens. On cancel
                 ' they are converted back so the stored values return to their original units. On
                 ' OK the values the dialog hands back are kept as they are.
                 dialog.PageSettings.Margins = PrinterUnitConvert.Convert(dialog.PageSettings.Margins, _
@@ -831,7 +831,7 @@ Public Class UCallView
                     UpdatePageSettings()
                     Return DialogResult.OK
                 Else
-                    If RegionInfo.CurrentRegion.IsMetric Then
+                    If RegionInfo.CurrentRegion.IsMetric AndAlso Type.GetType("Mono.Runtime") Is Nothing Then
                         dialog.PageSettings.Margins = PrinterUnitConvert.Convert(dialog.PageSettings.Margins, _
                                                         PrinterUnit.HundredthsOfAMillimeter, _
                                                         PrinterUnit.ThousandthsOfAnInch)

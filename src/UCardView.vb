@@ -896,8 +896,8 @@ Public Class UCardView
       ' If metric, convert the default page margins from thousandths of an inch to 
       ' hundredths of a millimeter.
       '--------------------------------------------------------------------------------
-      If Globalization.RegionInfo.CurrentRegion.IsMetric Then
-        ' In metric regions PageSetupDialog treats the incoming margins as hundredths of a
+      If Globalization.RegionInfo.CurrentRegion.IsMetric AndAlso Type.GetType("Mono.Runtime") Is Nothing Then
+        ' In metric regions .NET's PageSetupDialog treats the incoming margins as hundredths of a
         ' millimeter. Converting them first keeps the margins the same size when the dialog shows
         ' them.
         setupDialog.PageSettings.Margins = Printing.PrinterUnitConvert.Convert( _
@@ -916,7 +916,7 @@ Public Class UCardView
           ' If metric, convert the default page margin logic to thousandths of 
           ' an inch to differentiate.
           '--------------------------------------------------------------------------------
-          If Globalization.RegionInfo.CurrentRegion.IsMetric Then
+          If Globalization.RegionInfo.CurrentRegion.IsMetric AndAlso Type.GetType("Mono.Runtime") Is Nothing Then
             ' After a cancel, the margins are converted back so the document keeps hundredths of
             ' an inch.
             setupDialog.PageSettings.Margins = Printing.PrinterUnitConvert.Convert( _

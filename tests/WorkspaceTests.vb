@@ -267,4 +267,52 @@ Public Class WorkspaceTests
                End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Page Setup on the card and call sheets opens once and the view keeps the margin and orientation
+    ''' set in the dialog; a second opening shows them as they are, and Cancel changes nothing. The
+    ''' suite runs in a metric locale (C.UTF-8), where Mono's dialog shows whole millimetres.
+    ''' </summary>
+    <Fact>
+    Public Sub PageSetupOpensOnceAndKeepsTheDialogsSettings()
+        Ui.Run(Sub()
+                   Dim ws As FormWorkspace = Workspace.Main()
+                   Dim game As UGameDoc = Workspace.NewGame("Alphabet")
+                   Dim documents As Printing.PrintDocument() = {game.MyCardSheetView.MyPrintDocument, game.MyCallSheetView.MyPrintDocument}
+                   For tab As Integer = 1 To 2
+                       game.TabControlViews.SelectedTabIndex = tab
+                       Ui.Pump()
+                       Dim page As Printing.PageSettings = documents(tab - 1).DefaultPageSettings
+                       Dim shown As New List(Of String)
+                       Ui.Answer(PageSetupAnswer(shown, "30", True, "button_ok"))
+                       Ui.Answer(PageSetupAnswer(shown, "5", False, "button_cancel"))
+                       ws.ButtonItemPageSetup.RaiseClick()
+                       Assert.Equal({"25 False"}, shown)
+                       Assert.Equal(118, page.Margins.Left)
+                       Assert.True(page.Landscape)
+                       Dim margins As String = page.Margins.ToString()
+                       ws.ButtonItemPageSetup.RaiseClick()
+                       Assert.Equal({"25 False", "30 True"}, shown)
+                       Assert.Equal(margins, page.Margins.ToString())
+                       Assert.True(page.Landscape)
+                   Next
+                   Assert.True(Ui.AllAnswered())
+               End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Answers Mono's page setup dialog (a form of named controls): notes the left margin and
+    ''' orientation it shows, sets them and clicks the named button.
+    ''' </summary>
+    Private Shared Function PageSetupAnswer(ByVal shown As List(Of String), ByVal left As String, ByVal landscape As Boolean, ByVal button As String) As Func(Of Form, Boolean)
+        Return Function(f)
+                   If f.Text <> "Page Setup" Then Return False
+                   Dim named As Dictionary(Of String, Control) = Ui.AllControls(f).ToDictionary(Function(c) c.Name)
+                   shown.Add(named("textbox_left").Text & " " & CType(named("radio_landscape"), RadioButton).Checked)
+                   named("textbox_left").Text = left
+                   CType(named(If(landscape, "radio_landscape", "radio_portrait")), RadioButton).Checked = True
+                   CType(named(button), Button).PerformClick()
+                   Return True
+               End Function
+    End Function
+
 End Class
