@@ -64,7 +64,7 @@ Module Exceptions
                             tempStackTrace = tempStackTrace.Substring(slashIndex, tempStackTrace.Length - slashIndex)
                         End If
                         colonIndex = tempStackTrace.IndexOf(":", StringComparison.OrdinalIgnoreCase)
-                        If colonIndex <> -1 Then
+                        If colonIndex <> -1 AndAlso slashIndex <> -1 Then
                             tempStackTrace = tempStackTrace.Substring(colonIndex, tempStackTrace.Length - colonIndex)
                         End If
                         If tempStackTrace.IndexOfAny("\") = -1 Then

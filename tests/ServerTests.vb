@@ -64,6 +64,7 @@ Public Class ServerTests
                        For Each report As String In sent
                            Assert.Contains("This error was raised from the testing dialog.", report)
                            Assert.Contains("ADDITIONAL INFO FROM USER: Clicked Testing.", report)
+                           Assert.Matches("STACK: .*FormWorkspace\.ButtonItemTesting_Click", report)
                        Next
                    End Sub)
     End Sub
