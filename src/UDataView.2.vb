@@ -546,7 +546,7 @@ Partial Public Class UDataView
     Friend Property GameData() As GameDataCollection = New GameDataCollection
     Public Property GameGenerator As Game
     <Browsable(True)> Public Property GameStyle As String = String.Empty
-    <Browsable(True)> Public Property IsGenerated As Boolean
+    Public Property IsGenerated As Boolean
     Public Property DataRequiresUpdate As Boolean
     Public Property CardSheetMustRedraw As Boolean = True
     Public Property CallSheetMustRedraw As Boolean = True
