@@ -107,6 +107,7 @@ Public Class WorkspaceTests
                    Dim ws As FormWorkspace = Workspace.Main()
                    Dim game As UGameDoc = Workspace.NewGame("Antonyms")
                    Dim name As String = Guid.NewGuid().ToString("N") & ".bng"
+                   ws.AppSettings.GamesFolder = String.Empty ' as on a new profile, not the folder of the last save
                    Ui.AnswerFile(name)
                    ws.ButtonItemSaveAs.RaiseClick()
                    Dim tabs As Integer = ws.TabControlDocuments.Tabs.Count
