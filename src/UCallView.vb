@@ -1055,6 +1055,13 @@ Public Class UCallView
     Private Sub MyPrintDocumentPrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles MyPrintDocument.PrintPage
         Dim x As Integer = e.PageSettings.Margins.Left
         Dim y As Integer = e.PageSettings.Margins.Top
+        ' Mono's printer graphics place text in points whatever the page unit and ignore
+        ' OriginAtMargins, so there the page is drawn in points scaled to hundredths of an inch from
+        ' the margins. The whole transform is set, as Mono keeps one graphics for all the pages.
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then
+            e.Graphics.PageUnit = GraphicsUnit.Point
+            e.Graphics.Transform = New Drawing2D.Matrix(0.72F, 0, 0, 0.72F, 0.72F * x, 0.72F * y)
+        End If
 
         Try
             Pages.Item(m_printPageCount).Draw(e.Graphics, 1, x, y, True)

@@ -1146,6 +1146,13 @@ Public Class UCardView
     '    the end of the document is reached.
     '--------------------------------------------------------------------------------
     Try
+      ' Mono's printer graphics place text in points whatever the page unit and ignore
+      ' OriginAtMargins, so there the page is drawn in points scaled to hundredths of an inch from
+      ' the margins. The whole transform is set, as Mono keeps one graphics for all the pages.
+      If Type.GetType("Mono.Runtime") IsNot Nothing Then
+        e.Graphics.PageUnit = GraphicsUnit.Point
+        e.Graphics.Transform = New Drawing2D.Matrix(0.72F, 0, 0, 0.72F, 0.72F * marginX, 0.72F * marginY)
+      End If
       ' The printer page is drawn at scale 1 and shifted by the page margins. The screen draws at
       ' the zoom factor from origin 0, 0.
       Me.Pages.Item(m_printPageCount).Draw(e.Graphics, 1, marginX, marginY, True)

@@ -190,14 +190,21 @@ Public Class WorkspaceTests
 
     ''' <summary>
     ''' Print sends the card and call sheets to the printer chosen in the print dialog (CUPS' PDF
-    ''' printer, which writes ~root/PDF), each card page carrying the evaluation notice.
+    ''' printer, which writes ~root/PDF), each card page carrying the evaluation notice: every
+    ''' call, free cell and card number on the paper, a number inside its card's column.
     ''' </summary>
     <Fact>
     Public Sub PrintSendsCardAndCallSheetsToThePrinter()
         Dim started As Date = Now.AddSeconds(-1)
+        Dim cells As CardTableCell() = Nothing
+        Dim column As RectangleF
         Ui.Run(Sub()
                    Dim ws As FormWorkspace = Workspace.Main()
-                   Workspace.NewGame("Periodic Table")
+                   Dim game As UGameDoc = Workspace.NewGame("Classic Bingo (1-75)")
+                   cells = game.MyCardSheetView.Pages.SelectMany(Function(p) p.CardTables).SelectMany(Function(t) t.Columns).SelectMany(Function(c) c.Cells).ToArray()
+                   ' The first card's first column, in points (a page unit is a hundredth of an inch).
+                   Dim card As CardTable = game.MyCardSheetView.Pages(0).CardTables(0)
+                   column = New RectangleF(card.Columns(0).Left * 0.72F, card.Top * 0.72F, card.Columns(0).Width * 0.72F, card.Height * 0.72F)
                    Ui.Answer(Of FormPrintDialog)(Sub(dialog)
                                                      Assert.Equal("PDF", dialog.ComboBoxCardSheetPrinters.Text)
                                                      dialog.NumericUpDownCardSheets.Value = 1
@@ -215,9 +222,15 @@ Public Class WorkspaceTests
         Next
         Assert.True(pdfs.Length >= 2)
         Threading.Thread.Sleep(1000)
-        Dim texts As String() = pdfs.Select(Function(f) Process.Start(New ProcessStartInfo("pdftotext", """" & f & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd()).ToArray()
-        Assert.Contains(texts, Function(t) t.Contains("SCHOOLHOUSE") AndAlso t.Contains("Helium"))
-        Assert.Contains(texts, Function(t) t.Contains("CALL") AndAlso t.Contains("Hydrogen"))
+        ' Each PDF's words with their boxes in points, as pdftotext -bbox finds them.
+        Dim words = pdfs.Select(Function(f) Text.RegularExpressions.Regex.Matches(Process.Start(New ProcessStartInfo("pdftotext", "-bbox """ & f & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd(), "xMin=""(\S+)"" yMin=""(\S+)"" xMax=""(\S+)"" yMax=""(\S+)"">([^<]*)<").Cast(Of Text.RegularExpressions.Match)().Select(Function(m) (Box:=RectangleF.FromLTRB(Val(m.Groups(1).Value), Val(m.Groups(2).Value), Val(m.Groups(3).Value), Val(m.Groups(4).Value)), Text:=m.Groups(5).Value)).ToArray()).ToArray()
+        Dim cardWords = words.First(Function(w) w.Any(Function(c) c.Text = "FREE"))
+        Dim calls As String = String.Join(" ", words.First(Function(w) w.Any(Function(c) c.Text = "CALL")).Select(Function(c) c.Text))
+        Assert.Contains(cardWords, Function(c) c.Text = "SCHOOLHOUSE")
+        Assert.All(Enumerable.Range(1, 75), Sub(n) Assert.Matches("\b" & "BINGO"((n - 1) \ 15) & " ?- ?" & n & "\b", calls))
+        Assert.Equal(cells.Count(Function(c) c.FreeCell), cardWords.Count(Function(c) c.Text = "FREE"))
+        Assert.All(cells.Where(Function(c) Not c.FreeCell).GroupBy(Function(c) c.Answer), Sub(g) Assert.True(cardWords.Count(Function(c) c.Text = g.Key) >= g.Count(), g.Key))
+        Assert.Contains(cardWords, Function(c) c.Text = cells(0).Answer AndAlso column.Contains(c.Box))
     End Sub
 
     ''' <summary>
