@@ -5,7 +5,8 @@
 Public Class DataDialogTests
 
     ''' <summary>
-    ''' Symbols picked in Quick Symbols, opened while an answer is being edited, land at the caret.
+    ''' Symbols picked in Quick Symbols, opened by the data command bar's Symbols item while an answer
+    ''' is being edited, land at the caret.
     ''' </summary>
     <Fact>
     Public Sub QuickSymbolsLandInEditedCell()
@@ -24,7 +25,7 @@ Public Class DataDialogTests
                                                      d.FlowLayoutPanelSymbols.Controls.Cast(Of Button)().First(Function(b) b.Text = symbol).PerformClick()
                                                  Next
                                              End Sub, DialogResult.OK)
-                   view.CommandQuickSymbols.Execute()
+                   Workspace.ClickDataCommand("Symbols")
                    grid.EndEdit()
                    answer = CStr(grid.Rows(0).Cells(2).Value)
                End Sub)

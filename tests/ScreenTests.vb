@@ -11,17 +11,33 @@ Public Class ScreenTests
 
     ''' <summary>
     ''' The main window's data command items run the active data view's commands, and follow
-    ''' whether a data view is shown.
+    ''' whether a data view is shown; Cut, Copy and Paste work on the cell being edited, which a click
+    ''' on an item leaves in edit.
     ''' </summary>
     <Fact>
     Public Sub DataCommandItemsRunTheDataViewsHandlers()
         Ui.Run(Sub()
                    Dim ws As FormWorkspace = Workspace.Main()
                    Dim game As UGameDoc = Workspace.NewGame("Rhyming Words")
-                   ws.ButtonItemDeactivateAll.RaiseClick()
+                   Workspace.ClickDataCommand("Deactivate All")
                    Assert.All(ActiveFlags(game), Sub(active) Assert.False(active))
-                   ws.ButtonItemActivateAll.RaiseClick()
+                   Workspace.ClickDataCommand("Activate All")
                    Assert.All(ActiveFlags(game), Sub(active) Assert.True(active))
+
+                   Dim grid As DataGridView = game.MyDataView.DataGridView1
+                   Dim first As String = CStr(grid.Rows(0).Cells(2).Value), second As String = CStr(grid.Rows(1).Cells(2).Value)
+                   Dim edit = Sub(row As Integer, start As Integer, length As Integer, command As String)
+                                  If Not grid.IsCurrentCellInEditMode OrElse grid.CurrentCell.RowIndex <> row Then grid.CurrentCell = grid.Rows(row).Cells(2) : grid.BeginEdit(True)
+                                  game.MyDataView.CurrentCellAYTTextBoxBase.Select(start, length)
+                                  Workspace.ClickDataCommand(command)
+                                  Assert.True(grid.IsCurrentCellInEditMode AndAlso game.MyDataView.CurrentCellAYTTextBoxBase.Focused)
+                              End Sub
+                   edit(0, 0, 2, "Cut")
+                   edit(1, 0, 0, "Paste")
+                   edit(1, second.Length + 1, 1, "Copy")
+                   edit(1, 0, 0, "Paste")
+                   grid.EndEdit()
+                   Assert.Equal({first.Substring(2), second.Last() & first.Substring(0, 2) & second}, {CStr(grid.Rows(0).Cells(2).Value), CStr(grid.Rows(1).Cells(2).Value)})
 
                    game.TabControlViews.SelectedTabIndex = 1
                    Ui.Pump()

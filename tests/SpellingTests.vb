@@ -189,8 +189,9 @@ Public Class SpellingTests
     End Sub
 
     ''' <summary>
-    ''' In a cell being edited, the context menu offers the word's synonyms, and its Thesaurus item
-    ''' shows the meanings and synonyms of the word; Replace puts the chosen one in its place.
+    ''' In a cell being edited, a right click on a word opens the context menu with the word's synonyms,
+    ''' and the data command bar's Thesaurus item shows the meanings and synonyms of the word; Replace
+    ''' puts the chosen one in its place.
     ''' </summary>
     <Fact>
     Public Sub ThesaurusReplacesTheCellsWord()
@@ -202,7 +203,8 @@ Public Class SpellingTests
                    dv.DataGridView1.CurrentCell = dv.DataGridView1.Rows(0).Cells(4)
                    dv.DataGridView1.BeginEdit(True)
                    dv.CurrentCellAYTTextBoxBase.SelectionStart = 4
-                   dv.ContextMenuStripTextItemSetup(dv.ContextMenuStripText)
+                   Ui.Click(dv.CurrentCellAYTTextBoxBase, True, dv.CurrentCellAYTTextBoxBase.GetPositionFromCharIndex(4) + New Size(2, 2))
+                   Assert.True(dv.ContextMenuStripText.Visible)
                    Dim synonymsMenu = dv.ContextMenuStripText.Items.OfType(Of ToolStripMenuItem).Single(Function(m) m.Text = "Synonyms")
                    Assert.Contains("glad", synonymsMenu.DropDownItems.Cast(Of ToolStripItem).Select(Function(m) m.Text))
                    Ui.Answer(Function(f)
@@ -214,7 +216,8 @@ Public Class SpellingTests
                                  dialog.ButtonReplace.PerformClick()
                                  Return True
                              End Function)
-                   synonymsMenu.DropDownItems.Cast(Of ToolStripItem).Single(Function(m) m.Text = "&Thesaurus...").PerformClick()
+                   dv.ContextMenuStripText.Close()
+                   Workspace.ClickDataCommand("Thesaurus")
                    dv.DataGridView1.EndEdit()
                    texts = GridTexts(dv)
                    Close(doc)

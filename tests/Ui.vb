@@ -136,6 +136,21 @@ Friend Module Ui
     End Sub
 
     ''' <summary>
+    ''' Clicks the control (at its middle unless a point is given) with the left or, when right, the
+    ''' right mouse button, by the window messages a user's click sends it: so the control takes the
+    ''' focus if it would, and a right click opens its menu.
+    ''' </summary>
+    Public Sub Click(ByVal target As Control, Optional ByVal right As Boolean = False, Optional ByVal at As Point = Nothing)
+        If at.IsEmpty Then at = New Point(target.Width \ 2, target.Height \ 2)
+        Dim wndProc As Reflection.MethodInfo = GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Dim down As Integer = If(right, &H204, &H201) ' WM_RBUTTONDOWN or WM_LBUTTONDOWN; the button's up message is the next
+        Dim position As New IntPtr(at.Y << 16 Or at.X)
+        wndProc.Invoke(target, New Object() {Message.Create(target.Handle, down, New IntPtr(If(right, 2, 1)), position)})
+        wndProc.Invoke(target, New Object() {Message.Create(target.Handle, down + 1, IntPtr.Zero, position)})
+        Pump()
+    End Sub
+
+    ''' <summary>
     ''' Lets the window handle pending messages (layout, paint, timers).
     ''' </summary>
     Public Sub Pump(Optional ByVal times As Integer = 5)

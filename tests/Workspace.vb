@@ -65,6 +65,13 @@ Friend Module Workspace
     End Function
 
     ''' <summary>
+    ''' Clicks the item of the main window's data command bar that has the text, as a user does.
+    ''' </summary>
+    Public Sub ClickDataCommand(ByVal text As String)
+        Ui.Click(Ui.AllControls(Main().ItemPanelDataCommands).Single(Function(c) c.Text = text))
+    End Sub
+
+    ''' <summary>
     ''' A path for the named file in a new folder of its own under the temp folder.
     ''' </summary>
     Public Function TempFile(ByVal name As String) As String

@@ -167,10 +167,10 @@ Namespace DevComponents.DotNetBar
         End Function
 
         ''' <summary>
-        ''' Makes the control that shows this item: a flat button with the Text and Image.
+        ''' Makes the control that shows this item: a flat button with the Text and Image, that takes no focus.
         ''' </summary>
         Protected Overridable Function CreateView() As Control
-            Return New Button With {.FlatStyle = FlatStyle.Flat, .AutoSize = True, .AutoSizeMode = AutoSizeMode.GrowAndShrink,
+            Return New ItemButton With {.FlatStyle = FlatStyle.Flat, .AutoSize = True, .AutoSizeMode = AutoSizeMode.GrowAndShrink,
                 .BackColor = Color.Transparent, .TextImageRelation = TextImageRelation.ImageBeforeText, .Margin = New Padding(1)}
         End Function
 
@@ -213,6 +213,17 @@ Namespace DevComponents.DotNetBar
         End Sub
 
         Protected Overridable Sub OnSubItemsChanged()
+        End Sub
+    End Class
+
+    ''' <summary>
+    ''' A button that takes no focus when clicked, as the items of a bar take none.
+    ''' </summary>
+    Friend Class ItemButton
+        Inherits Button
+
+        Public Sub New()
+            SetStyle(ControlStyles.Selectable, False)
         End Sub
     End Class
 

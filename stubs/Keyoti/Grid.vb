@@ -139,13 +139,15 @@ Namespace Keyoti.RapidSpell.Grid
         Public Property AsYouType() As RapidSpellAsYouType
 
         ''' <summary>
-        ''' The menu of the text box.
+        ''' The menu of the text box; it takes the place of the text box's own menu (Mono's TextBox has a
+        ''' ContextMenu, which would show before a ContextMenuStrip).
         ''' </summary>
         Public Property ContextMenuStripDefault() As ContextMenuStrip
             Get
                 Return ContextMenuStrip
             End Get
             Set(ByVal value As ContextMenuStrip)
+                ContextMenu = Nothing
                 ContextMenuStrip = value
             End Set
         End Property
