@@ -57,4 +57,43 @@ Public Class ScreenTests
                End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Typing into the grid of a second new game (a click in an Answer cell, keys, Tab and Enter:
+    ''' over a row, then into the new row), ticking an Active box and Save As leave both item counts
+    ''' at what the grid holds.
+    ''' </summary>
+    <Fact>
+    Public Sub TypedRowsAndTickedBoxKeepTheItemCounts()
+        Ui.Run(Sub()
+                   Dim ws As FormWorkspace = Workspace.Main()
+                   Workspace.NewGame("Blank Word List")
+                   Dim view As UDataView = Workspace.NewGame("States and Capitals").MyDataView
+                   Dim grid As DataGridView = view.DataGridView1
+                   AssertCountsMatchGrid(view)
+                   Ui.Click(grid, Center(grid.GetCellDisplayRectangle(2, 0, False)))
+                   Ui.Type("Maine" & vbCr)
+                   Ui.Wheel(grid, -30)
+                   For Each word As String In {"Utah", "Ohio"}
+                       Ui.Click(grid, Center(grid.GetCellDisplayRectangle(2, grid.NewRowIndex, False)))
+                       Ui.Type(word & vbTab & vbCr)
+                   Next
+                   Ui.Click(grid, Center(grid.GetCellDisplayRectangle(1, 49, False)))
+                   Ui.AnswerFile(Workspace.TempFile("States.bng"))
+                   ws.ButtonItemSaveAs.RaiseClick()
+                   AssertCountsMatchGrid(view)
+                   Assert.Equal({"Maine", "Utah", "Ohio", Nothing}, grid.Rows.Cast(Of DataGridViewRow)().Where(Function(r) r.Index = 0 OrElse r.Index >= 50).Select(Function(r) CStr(r.Cells(2).Value)))
+                   Assert.True(CBool(grid.Rows(49).Cells(1).Value))
+               End Sub)
+    End Sub
+
+    Private Shared Function Center(ByVal r As Rectangle) As Point
+        Return New Point(r.X + r.Width \ 2, r.Y + r.Height \ 2)
+    End Function
+
+    Private Shared Sub AssertCountsMatchGrid(ByVal view As UDataView)
+        Dim rows As DataGridViewRow() = view.DataGridView1.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow).ToArray()
+        Assert.Equal("Total Items:  " & rows.Length, view.LabelItemTotalItems.Text)
+        Assert.Equal("Active Items:  " & rows.Count(Function(r) CBool(r.Cells(1).Value)), view.LabelItemActiveItems.Text)
+    End Sub
+
 End Class

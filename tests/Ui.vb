@@ -136,6 +136,46 @@ Friend Module Ui
     End Sub
 
     ''' <summary>
+    ''' Clicks the control at the point with the left mouse button, as the window system reports it.
+    ''' </summary>
+    Public Sub Click(ByVal target As Control, ByVal point As Point)
+        Send(target, &H201, 1, point.Y << 16 Or point.X) ' WM_LBUTTONDOWN
+        Send(target, &H202, 0, point.Y << 16 Or point.X) ' WM_LBUTTONUP
+    End Sub
+
+    ''' <summary>
+    ''' Turns the mouse wheel over the control by the notches given (less than 0: down).
+    ''' </summary>
+    Public Sub Wheel(ByVal target As Control, ByVal notches As Integer)
+        For i As Integer = 1 To Math.Abs(notches)
+            Send(target, &H20A, Math.Sign(notches) * 120 << 16) ' WM_MOUSEWHEEL
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Types the text on the keyboard (vbTab and vbCr are the Tab and Enter keys): each key goes to
+    ''' the control that has the focus, and is lost when none has.
+    ''' </summary>
+    Public Sub Type(ByVal text As String)
+        For Each c As Char In text
+            Dim target As Control = Application.OpenForms.Cast(Of Form)().SelectMany(AddressOf AllControls).FirstOrDefault(Function(x) x.Focused)
+            If target Is Nothing Then Continue For
+            If Not Send(target, &H100, AscW(Char.ToUpper(c))) Then Send(target, &H102, AscW(c)) ' WM_KEYDOWN, WM_CHAR
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Passes the message as the message loop does: first to PreProcessControlMessage, then, unless
+    ''' that used it (True), to the control's window procedure.
+    ''' </summary>
+    Private Function Send(ByVal target As Control, ByVal msg As Integer, ByVal wParam As Integer, Optional ByVal lParam As Integer = 0) As Boolean
+        Dim m As Message = Message.Create(target.Handle, msg, New IntPtr(wParam), New IntPtr(lParam))
+        If target.PreProcessControlMessage(m) = PreProcessControlState.MessageProcessed Then Return True
+        GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(target, {m})
+        Return False
+    End Function
+
+    ''' <summary>
     ''' Lets the window handle pending messages (layout, paint, timers).
     ''' </summary>
     Public Sub Pump(Optional ByVal times As Integer = 5)

@@ -221,23 +221,37 @@ Public Class WorkspaceTests
     End Sub
 
     ''' <summary>
-    ''' Preferences apply the theme, save reminder and spelling choices to the open games.
+    ''' Preferences apply the theme, save reminder and spelling choices to the open games; a new
+    ''' game's grid shows its cells in the data font chosen.
     ''' </summary>
     <Fact>
     Public Sub PreferencesApplyToOpenGames()
         Ui.Run(Sub()
                    Dim ws As FormWorkspace = Workspace.Main()
                    Dim game As UGameDoc = Workspace.NewGame("Alphabet")
-                   Ui.Answer(Of FormOptions)(Sub(options)
-                                                 options.ComboBoxTheme.SelectedIndex = 8
-                                                 options.ComboBoxBackupInterval.SelectedIndex = 3
-                                                 options.ButtonOk.PerformClick()
-                                             End Sub, DialogResult.OK)
+                   Ui.Answer(Of FormFontDialog)(Sub(dialog) dialog.ComboBoxExSizes.SelectedItem = 20, DialogResult.OK)
+                   Ui.Answer(Function(f)
+                                 Dim options As FormOptions = TryCast(f, FormOptions)
+                                 If options Is Nothing Then Return False
+                                 ' Run from the dialog's own loop, so the font dialog it opens is answered too.
+                                 options.BeginInvoke(Sub()
+                                                         options.ComboBoxTheme.SelectedIndex = 8
+                                                         options.ComboBoxBackupInterval.SelectedIndex = 3
+                                                         options.SuperTabControl1.SelectedTab = options.SuperTabItemFont
+                                                         options.ButtonFontDialog.PerformClick()
+                                                         options.ButtonOk.PerformClick()
+                                                         options.DialogResult = DialogResult.OK
+                                                     End Sub)
+                                 Return True
+                             End Function)
                    ws.ButtonItemOptions.RaiseClick()
                    Assert.Equal(Color.FromArgb(164, 55, 58).ToArgb(), ws.StyleManager1.MetroColorParameters.BaseColor.ToArgb())
                    Assert.Equal(ws.MetroCanvasShadeLight, game.MyDataView.DataGridView1.BackgroundColor)
                    Assert.Equal(15 * 60000, ws.TimerSaveReminder.Interval)
                    Assert.Equal(3, ws.AppSettings.SaveReminder)
+                   Dim cell As DataGridViewCell = Workspace.NewGame("Alphabet").MyDataView.DataGridView1.Rows(0).Cells("ColumnAnswer")
+                   Assert.Equal(ws.AppSettings.DefaultDataGridFont, cell.InheritedStyle.Font)
+                   Assert.Equal(20.0F, cell.InheritedStyle.Font.Size)
                End Sub)
     End Sub
 

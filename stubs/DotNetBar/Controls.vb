@@ -200,14 +200,64 @@ Namespace DevComponents.DotNetBar.Controls
         Public Property SelectAllSignVisible As Boolean = True
 
         Private Shared ReadOnly OnMono As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing
+        Private m_newRow As DataGridViewRow
+        Private m_font As Font
+        Private m_creatingHandle As Boolean
 
         ''' <summary>
         ''' When the user starts a row in the new row, .NET adds the next new row and raises RowsAdded
-        ''' for it; Mono adds it without that event, so it is raised here.
+        ''' for it. Mono adds it without that event once the started row is committed, and raises
+        ''' UserAddedRow whenever the current cell enters the new row; so RowsAdded is raised here when
+        ''' the new row entered before has become a row, and when the new row of an empty grid is
+        ''' entered (so that first row gets the number, picture and column a new row is given).
         ''' </summary>
         Protected Overrides Sub OnUserAddedRow(ByVal e As DataGridViewRowEventArgs)
-            If OnMono Then OnRowsAdded(New DataGridViewRowsAddedEventArgs(e.Row.Index, 1))
+            If OnMono AndAlso (e.Row.Index = 0 OrElse m_newRow?.DataGridView Is Me AndAlso Not m_newRow.IsNewRow) Then OnRowsAdded(New DataGridViewRowsAddedEventArgs(e.Row.Index, 1))
+            m_newRow = e.Row
             MyBase.OnUserAddedRow(e)
+        End Sub
+
+        ''' <summary>
+        ''' Mono replaces the new row when the window is created, raising RowsRemoved (and no RowsAdded)
+        ''' and losing the values set in it; .NET keeps the row, so the event is held back here and the
+        ''' values are set in the new one.
+        ''' </summary>
+        Protected Overrides Sub OnHandleCreated(ByVal e As EventArgs)
+            Dim newRow As DataGridViewRow = If(OnMono AndAlso NewRowIndex >= 0, Rows(NewRowIndex), Nothing)
+            m_creatingHandle = OnMono
+            MyBase.OnHandleCreated(e)
+            m_creatingHandle = False
+            If newRow IsNot Nothing AndAlso newRow.DataGridView Is Nothing Then Rows(NewRowIndex).SetValues(newRow.Cells.Cast(Of DataGridViewCell)().Select(Function(c) c.Value).ToArray())
+        End Sub
+
+        Protected Overrides Sub OnRowsRemoved(ByVal e As DataGridViewRowsRemovedEventArgs)
+            If Not m_creatingHandle Then MyBase.OnRowsRemoved(e)
+        End Sub
+
+        ''' <summary>
+        ''' .NET carries a font change into a DefaultCellStyle font equal to the old font; Mono does not.
+        ''' </summary>
+        Protected Overrides Sub OnFontChanged(ByVal e As EventArgs)
+            If OnMono AndAlso Object.Equals(DefaultCellStyle.Font, m_font) Then DefaultCellStyle.Font = Font
+            m_font = Font
+            MyBase.OnFontChanged(e)
+        End Sub
+
+        ''' <summary>
+        ''' .NET commits nothing when the current cell is not being edited; Mono sets its value again,
+        ''' raising CellValueChanged for a value that did not change.
+        ''' </summary>
+        Public Shadows Function CommitEdit(ByVal context As DataGridViewDataErrorContexts) As Boolean
+            Return (OnMono AndAlso Not IsCurrentCellInEditMode) OrElse MyBase.CommitEdit(context)
+        End Function
+
+        ''' <summary>
+        ''' .NET focuses a grid that is clicked; Mono only makes it the active control, which leaves it
+        ''' without the keyboard when its window does not have the focus (as after a dialog).
+        ''' </summary>
+        Protected Overrides Sub OnMouseDown(ByVal e As MouseEventArgs)
+            If OnMono AndAlso Not ContainsFocus Then Focus()
+            MyBase.OnMouseDown(e)
         End Sub
 
         ''' <summary>
