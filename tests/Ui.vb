@@ -142,13 +142,43 @@ Friend Module Ui
     ''' </summary>
     Public Sub Click(ByVal target As Control, Optional ByVal right As Boolean = False, Optional ByVal at As Point = Nothing)
         If at.IsEmpty Then at = New Point(target.Width \ 2, target.Height \ 2)
-        Dim wndProc As Reflection.MethodInfo = GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
         Dim down As Integer = If(right, &H204, &H201) ' WM_RBUTTONDOWN or WM_LBUTTONDOWN; the button's up message is the next
-        Dim position As New IntPtr(at.Y << 16 Or at.X)
-        wndProc.Invoke(target, New Object() {Message.Create(target.Handle, down, New IntPtr(If(right, 2, 1)), position)})
-        wndProc.Invoke(target, New Object() {Message.Create(target.Handle, down + 1, IntPtr.Zero, position)})
+        Send(target, down, If(right, 2, 1), at.Y << 16 Or at.X)
+        Send(target, down + 1, 0, at.Y << 16 Or at.X)
         Pump()
     End Sub
+
+    ''' <summary>
+    ''' Turns the mouse wheel over the control by the notches given (less than 0: down).
+    ''' </summary>
+    Public Sub Wheel(ByVal target As Control, ByVal notches As Integer)
+        For i As Integer = 1 To Math.Abs(notches)
+            Send(target, &H20A, Math.Sign(notches) * 120 << 16) ' WM_MOUSEWHEEL
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Types the text on the keyboard (vbTab and vbCr are the Tab and Enter keys): each key goes to
+    ''' the control that has the focus, and is lost when none has.
+    ''' </summary>
+    Public Sub Type(ByVal text As String)
+        For Each c As Char In text
+            Dim target As Control = Application.OpenForms.Cast(Of Form)().SelectMany(AddressOf AllControls).FirstOrDefault(Function(x) x.Focused)
+            If target Is Nothing Then Continue For
+            If Not Send(target, &H100, AscW(Char.ToUpper(c))) Then Send(target, &H102, AscW(c)) ' WM_KEYDOWN, WM_CHAR
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Passes the message as the message loop does: first to PreProcessControlMessage, then, unless
+    ''' that used it (True), to the control's window procedure.
+    ''' </summary>
+    Private Function Send(ByVal target As Control, ByVal msg As Integer, ByVal wParam As Integer, Optional ByVal lParam As Integer = 0) As Boolean
+        Dim m As Message = Message.Create(target.Handle, msg, New IntPtr(wParam), New IntPtr(lParam))
+        If target.PreProcessControlMessage(m) = PreProcessControlState.MessageProcessed Then Return True
+        GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(target, {m})
+        Return False
+    End Function
 
     ''' <summary>
     ''' Lets the window handle pending messages (layout, paint, timers).
