@@ -206,6 +206,27 @@ Public Class OptionsPaneTests
         Assert.True(Ui.AllAnswered())
     End Sub
 
+    ''' <summary>
+    ''' The top row of each view's options pane shows all its items: the "Save options on close"
+    ''' tick box is visible and inside the pane.
+    ''' </summary>
+    <Fact>
+    Public Sub SaveOptionsOnCloseShowsInEachPane()
+        Ui.Run(Sub()
+                   Dim game As UGameDoc = NewGame("Basic Addition")
+                   Dim panes As DevComponents.DotNetBar.ItemPanel() = {game.MyDataView.ItemPanelOptions, game.MyCardSheetView.ItemPanelOptions, game.MyCallSheetView.ItemPanelOptions}
+                   For i As Integer = 0 To 2
+                       game.TabControlViews.SelectedTabIndex = i
+                       Ui.Pump()
+                       Dim box As Control = Ui.AllControls(panes(i)).First(Function(c) c.Text = "Save options on close")
+                       Assert.True(box.Visible)
+                       Assert.True(panes(i).ClientRectangle.Contains(panes(i).RectangleToClient(box.RectangleToScreen(box.ClientRectangle))))
+                   Next
+                   Discard(game)
+               End Sub)
+        Assert.True(Ui.AllAnswered())
+    End Sub
+
 #Region " Helpers "
 
     ''' <summary>Makes a game through the main window's New command.</summary>

@@ -85,16 +85,23 @@ Namespace DevComponents.DotNetBar
         End Property
 
         Private m_fitting As Boolean
+        Private m_height As Integer
 
         ''' <summary>
-        ''' A row of items wraps onto more rows only when the panel is tall enough to show them; otherwise it stays
-        ''' one row, cut off at the right. A column never wraps.
+        ''' A row of items (and the row of each container in it) wraps onto more rows where it is too wide, and the
+        ''' panel grows to show them all, never below the height it was given. A column never wraps.
         ''' </summary>
         Protected Overrides Sub OnLayout(levent As LayoutEventArgs)
             If Not m_fitting Then
                 m_fitting = True
                 WrapContents = m_orientation = eOrientation.Horizontal
-                If WrapContents Then WrapContents = GetPreferredSize(New Size(Width, 0)).Height <= Height
+                If WrapContents AndAlso m_height > 0 Then
+                    For Each box As FlowLayoutPanel In Controls.OfType(Of FlowLayoutPanel)()
+                        box.MaximumSize = New Size(DisplayRectangle.Width, 0)
+                        box.WrapContents = True
+                    Next
+                    Height = Math.Max(m_height, GetPreferredSize(New Size(Width, 0)).Height)
+                End If
                 m_fitting = False
             End If
             MyBase.OnLayout(levent)
@@ -111,6 +118,7 @@ Namespace DevComponents.DotNetBar
 
         Protected Overrides Sub OnHandleCreated(e As EventArgs)
             MyBase.OnHandleCreated(e)
+            If m_height = 0 Then m_height = Height
             ShowItems()
         End Sub
 
