@@ -208,7 +208,8 @@ Public Class OptionsPaneTests
 
     ''' <summary>
     ''' The top row of each view's options pane shows all its items: the "Save options on close"
-    ''' tick box is visible and inside the pane.
+    ''' tick box is visible and inside the pane. An item without a picture shows the picture column's
+    ''' blank placeholder.
     ''' </summary>
     <Fact>
     Public Sub SaveOptionsOnCloseShowsInEachPane()
@@ -222,6 +223,9 @@ Public Class OptionsPaneTests
                        Assert.True(box.Visible)
                        Assert.True(panes(i).ClientRectangle.Contains(panes(i).RectangleToClient(box.RectangleToScreen(box.ClientRectangle))))
                    Next
+                   Dim picture As DataGridViewCell = game.MyDataView.DataGridView1.Rows(0).Cells("ColumnPicture")
+                   Assert.Null(picture.Value)
+                   Assert.IsAssignableFrom(Of Image)(picture.FormattedValue)
                    Discard(game)
                End Sub)
         Assert.True(Ui.AllAnswered())

@@ -268,6 +268,14 @@ Namespace DevComponents.DotNetBar.Controls
             If OnMono AndAlso e.RowIndex = NewRowIndex Then Return
             MyBase.OnCellValueChanged(e)
         End Sub
+
+        ''' <summary>
+        ''' Mono shows its missing-image mark for an empty image cell instead of the column's NullValue.
+        ''' </summary>
+        Protected Overrides Sub OnCellFormatting(ByVal e As DataGridViewCellFormattingEventArgs)
+            If OnMono AndAlso e.Value Is Nothing AndAlso TypeOf Columns(e.ColumnIndex).DefaultCellStyle.NullValue Is Image Then e.Value = Columns(e.ColumnIndex).DefaultCellStyle.NullValue
+            MyBase.OnCellFormatting(e)
+        End Sub
     End Class
 
     ''' <summary>
