@@ -3,6 +3,22 @@ Imports System.ComponentModel
 
 Module PrintUtilities
 
+    ''' <summary>
+    ''' True under Mono, whose page setup dialog and printer graphics differ from .NET's.
+    ''' </summary>
+    Public ReadOnly OnMono As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing
+
+    ''' <summary>
+    ''' Mono's printer graphics place text in points whatever the page unit and ignore
+    ''' OriginAtMargins, so there the page is drawn in points scaled to hundredths of an inch from
+    ''' the margins. The whole transform is set, as Mono keeps one graphics for all the pages.
+    ''' </summary>
+    Public Sub PlaceAtMarginsOnMono(ByVal graphics As Graphics, ByVal marginX As Integer, ByVal marginY As Integer)
+        If Not OnMono Then Return
+        graphics.PageUnit = GraphicsUnit.Point
+        graphics.Transform = New Drawing2D.Matrix(0.72F, 0, 0, 0.72F, 0.72F * marginX, 0.72F * marginY)
+    End Sub
+
     Public Function PrinterInstalled() As Boolean
         Try
             If PrinterSettings.InstalledPrinters.Count > 0 Then Return True

@@ -817,7 +817,7 @@ Public Class UCallView
             ' Get user locale (regional and language options) in order to find out the
             ' measument system used. If metric system is used the initial page settings
             ' must be modified.
-            If RegionInfo.CurrentRegion.IsMetric AndAlso Type.GetType("Mono.Runtime") Is Nothing Then
+            If RegionInfo.CurrentRegion.IsMetric AndAlso Not PrintUtilities.OnMono Then
                 ' On metric locales under .NET the margins are converted before the dialog opens. On cancel
                 ' they are converted back so the stored values return to their original units. On
                 ' OK the values the dialog hands back are kept as they are.
@@ -831,7 +831,7 @@ Public Class UCallView
                     UpdatePageSettings()
                     Return DialogResult.OK
                 Else
-                    If RegionInfo.CurrentRegion.IsMetric AndAlso Type.GetType("Mono.Runtime") Is Nothing Then
+                    If RegionInfo.CurrentRegion.IsMetric AndAlso Not PrintUtilities.OnMono Then
                         dialog.PageSettings.Margins = PrinterUnitConvert.Convert(dialog.PageSettings.Margins, _
                                                         PrinterUnit.HundredthsOfAMillimeter, _
                                                         PrinterUnit.ThousandthsOfAnInch)
@@ -1055,13 +1055,7 @@ Public Class UCallView
     Private Sub MyPrintDocumentPrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles MyPrintDocument.PrintPage
         Dim x As Integer = e.PageSettings.Margins.Left
         Dim y As Integer = e.PageSettings.Margins.Top
-        ' Mono's printer graphics place text in points whatever the page unit and ignore
-        ' OriginAtMargins, so there the page is drawn in points scaled to hundredths of an inch from
-        ' the margins. The whole transform is set, as Mono keeps one graphics for all the pages.
-        If Type.GetType("Mono.Runtime") IsNot Nothing Then
-            e.Graphics.PageUnit = GraphicsUnit.Point
-            e.Graphics.Transform = New Drawing2D.Matrix(0.72F, 0, 0, 0.72F, 0.72F * x, 0.72F * y)
-        End If
+        PrintUtilities.PlaceAtMarginsOnMono(e.Graphics, x, y)
 
         Try
             Pages.Item(m_printPageCount).Draw(e.Graphics, 1, x, y, True)

@@ -896,7 +896,7 @@ Public Class UCardView
       ' If metric, convert the default page margins from thousandths of an inch to 
       ' hundredths of a millimeter.
       '--------------------------------------------------------------------------------
-      If Globalization.RegionInfo.CurrentRegion.IsMetric AndAlso Type.GetType("Mono.Runtime") Is Nothing Then
+      If Globalization.RegionInfo.CurrentRegion.IsMetric AndAlso Not PrintUtilities.OnMono Then
         ' In metric regions .NET's PageSetupDialog treats the incoming margins as hundredths of a
         ' millimeter. Converting them first keeps the margins the same size when the dialog shows
         ' them.
@@ -916,7 +916,7 @@ Public Class UCardView
           ' If metric, convert the default page margin logic to thousandths of 
           ' an inch to differentiate.
           '--------------------------------------------------------------------------------
-          If Globalization.RegionInfo.CurrentRegion.IsMetric AndAlso Type.GetType("Mono.Runtime") Is Nothing Then
+          If Globalization.RegionInfo.CurrentRegion.IsMetric AndAlso Not PrintUtilities.OnMono Then
             ' After a cancel, the margins are converted back so the document keeps hundredths of
             ' an inch.
             setupDialog.PageSettings.Margins = Printing.PrinterUnitConvert.Convert( _
@@ -1146,13 +1146,7 @@ Public Class UCardView
     '    the end of the document is reached.
     '--------------------------------------------------------------------------------
     Try
-      ' Mono's printer graphics place text in points whatever the page unit and ignore
-      ' OriginAtMargins, so there the page is drawn in points scaled to hundredths of an inch from
-      ' the margins. The whole transform is set, as Mono keeps one graphics for all the pages.
-      If Type.GetType("Mono.Runtime") IsNot Nothing Then
-        e.Graphics.PageUnit = GraphicsUnit.Point
-        e.Graphics.Transform = New Drawing2D.Matrix(0.72F, 0, 0, 0.72F, 0.72F * marginX, 0.72F * marginY)
-      End If
+      PrintUtilities.PlaceAtMarginsOnMono(e.Graphics, marginX, marginY)
       ' The printer page is drawn at scale 1 and shifted by the page margins. The screen draws at
       ' the zoom factor from origin 0, 0.
       Me.Pages.Item(m_printPageCount).Draw(e.Graphics, 1, marginX, marginY, True)
