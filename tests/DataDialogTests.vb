@@ -109,8 +109,7 @@ Public Class DataDialogTests
                        grid.GetType().GetMethod("OnCellDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {New DataGridViewCellEventArgs(3, 0)})
                        doc.TabControlViews.SelectedTabIndex = 1
                        Ui.Pump()
-                       Dim cards = doc.MyCardSheetView.Pages.Cast(Of CardPage)().SelectMany(Function(page) page.CardTables.Cast(Of CardTable)()).
-                           SelectMany(Function(table) table.Columns).SelectMany(Function(column) column.Cells).Where(Function(c) c.Answer = "apple")
+                       Dim cards = Workspace.CardCells(doc).Where(Function(c) c.Answer = "apple")
                        seen.Add(Describe(CType(grid.Rows(0).Cells(3).Value, Image)) & " " & cards.Select(Function(c) IsRed(c.Picture)).Distinct().Single())
                        doc.TabControlViews.SelectedTabIndex = 0
                        Ui.Pump()

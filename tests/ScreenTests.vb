@@ -65,8 +65,7 @@ Public Class ScreenTests
                    Assert.Equal("Card Sheet View", game.CurrentView)
                    Assert.False(game.MyDataView.CardSheetMustRedraw)
                    Dim active As New HashSet(Of String)(grid.Rows.Cast(Of DataGridViewRow)().Take(24).Select(Function(r) CStr(r.Cells("ColumnAnswer").Value)))
-                   Dim dealt As List(Of String) = game.MyCardSheetView.Pages.Cast(Of CardPage)().SelectMany(Function(p) p.CardTables.Cast(Of CardTable)()) _
-                       .SelectMany(Function(t) t.Columns.Cast(Of CardTableColumn)()).SelectMany(Function(c) c.Cells.Cast(Of CardTableCell)()) _
+                   Dim dealt As List(Of String) = Workspace.CardCells(game) _
                        .Where(Function(c) Not c.FreeCell AndAlso c.Answer <> String.Empty).Select(Function(c) c.Answer).ToList()
                    Assert.NotEmpty(dealt)
                    Assert.All(dealt, Sub(answer) Assert.Contains(answer, active))
@@ -98,8 +97,7 @@ Public Class ScreenTests
                    Assert.Equal(29, grid.Rows.Count)
                    game.TabControlViews.SelectedTabIndex = 1
                    Ui.Pump()
-                   Dim answers = game.MyCardSheetView.Pages.Cast(Of CardPage)().SelectMany(Function(p) p.CardTables.Cast(Of CardTable)()) _
-                       .SelectMany(Function(t) t.Columns.Cast(Of CardTableColumn)()).SelectMany(Function(c) c.Cells.Cast(Of CardTableCell)()).Select(Function(c) c.Answer).ToList()
+                   Dim answers = Workspace.CardCells(game).Select(Function(c) c.Answer).ToList()
                    Assert.Contains("vimbal", answers)
                    Assert.Contains("wexlor", answers)
                End Sub)

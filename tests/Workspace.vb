@@ -80,6 +80,14 @@ Friend Module Workspace
         Return IO.Path.Combine(folder, name)
     End Function
 
+    ''' <summary>
+    ''' Every cell of every card on the game's card sheet pages.
+    ''' </summary>
+    Public Function CardCells(ByVal game As UGameDoc) As IEnumerable(Of CardTableCell)
+        Return game.MyCardSheetView.Pages.Cast(Of CardPage)().SelectMany(Function(p) p.CardTables.Cast(Of CardTable)()) _
+            .SelectMany(Function(t) t.Columns.Cast(Of CardTableColumn)()).SelectMany(Function(c) c.Cells.Cast(Of CardTableCell)())
+    End Function
+
     Private Function AllNodes(ByVal nodes As TreeNodeCollection) As IEnumerable(Of TreeNode)
         Return nodes.Cast(Of TreeNode)().SelectMany(Function(n) {n}.Concat(AllNodes(n.Nodes)))
     End Function

@@ -206,7 +206,7 @@ Public Class WorkspaceTests
     End Function
 
     Private Shared Function CardsText(ByVal game As UGameDoc) As String
-        Return String.Join("|", game.MyCardSheetView.Pages.Cast(Of CardPage)().SelectMany(Function(p) p.CardTables.Cast(Of CardTable)()).SelectMany(Function(t) t.Columns.Cast(Of CardTableColumn)()).SelectMany(Function(c) c.Cells.Cast(Of CardTableCell)()).Select(Function(c) c.Answer))
+        Return String.Join("|", Workspace.CardCells(game).Select(Function(c) c.Answer))
     End Function
 
     ''' <summary>
@@ -222,7 +222,7 @@ Public Class WorkspaceTests
         Ui.Run(Sub()
                    Dim ws As FormWorkspace = Workspace.Main()
                    Dim game As UGameDoc = Workspace.NewGame("Classic Bingo (1-75)")
-                   cells = game.MyCardSheetView.Pages.SelectMany(Function(p) p.CardTables).SelectMany(Function(t) t.Columns).SelectMany(Function(c) c.Cells).ToArray()
+                   cells = Workspace.CardCells(game).ToArray()
                    ' The first card's first column, in points (a page unit is a hundredth of an inch).
                    Dim card As CardTable = game.MyCardSheetView.Pages(0).CardTables(0)
                    column = New RectangleF(card.Columns(0).Left * 0.72F, card.Top * 0.72F, card.Columns(0).Width * 0.72F, card.Height * 0.72F)
