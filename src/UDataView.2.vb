@@ -68,6 +68,8 @@ Partial Public Class UDataView
         End If
         ' Relies on GameData having been filled by AddGameGenerator above.
         SetItemActivation(m_activeItemCount)
+        ' Counted from the grid, which ShowData fills and recounts: a list with no items shows 0.
+        m_activeItemCount = GetItemActivationCount()
         UpdateItemCounts()
 
         ' Only math games get the generator options panel and the Generate button.

@@ -209,6 +209,7 @@ Partial Public Class UDataView
 
     ''' <summary>
     ''' Numbers every row from 1, the new row included: three items and the new row show 1, 2, 3, 4.
+    ''' The active count is taken again from the rows, so rows deleted are no longer counted.
     ''' </summary>
     Private Sub UpdateIndexing()
         DataGridView1.SuspendLayout()
@@ -216,6 +217,7 @@ Partial Public Class UDataView
             DataGridView1.Rows(i).Cells(0).Value = i + 1
         Next
         DataGridView1.ResumeLayout()
+        m_activeItemCount = GetItemActivationCount()
         UpdateItemCounts()
     End Sub
 

@@ -105,14 +105,14 @@ Public Class ScreenTests
 
     ''' <summary>
     ''' Typing into the grid of a second new game (a click in an Answer cell, keys, Tab and Enter:
-    ''' over a row, then into the new row), ticking an Active box and Save As leave both item counts
-    ''' at what the grid holds.
+    ''' over a row, then into the new row), ticking an Active box, Save As and Delete Row (one row,
+    ''' then two) leave both item counts at what the grid holds; the Blank Word List counts none.
     ''' </summary>
     <Fact>
     Public Sub TypedRowsAndTickedBoxKeepTheItemCounts()
         Ui.Run(Sub()
                    Dim ws As FormWorkspace = Workspace.Main()
-                   Workspace.NewGame("Blank Word List")
+                   AssertCountsMatchGrid(Workspace.NewGame("Blank Word List").MyDataView)
                    Dim view As UDataView = Workspace.NewGame("States and Capitals").MyDataView
                    Dim grid As DataGridView = view.DataGridView1
                    AssertCountsMatchGrid(view)
@@ -129,6 +129,12 @@ Public Class ScreenTests
                    AssertCountsMatchGrid(view)
                    Assert.Equal({"Maine", "Utah", "Ohio", Nothing}, grid.Rows.Cast(Of DataGridViewRow)().Where(Function(r) r.Index = 0 OrElse r.Index >= 50).Select(Function(r) CStr(r.Cells(2).Value)))
                    Assert.True(CBool(grid.Rows(49).Cells(1).Value))
+                   For Each rows As Integer() In {({0}), ({1, 2})}
+                       grid.ClearSelection()
+                       Array.ForEach(rows, Sub(r) grid.Rows(r).Selected = True)
+                       Workspace.ClickDataCommand("Delete Row")
+                       AssertCountsMatchGrid(view)
+                   Next
                End Sub)
     End Sub
 
