@@ -198,8 +198,8 @@ Public Class AdvancedSubtractionGame
                 If AllowNegativeDifferences = False Then
                     Dim attempts As Integer = 0
                     ' Up to 101 draws per pass. If the 101st still gives a negative
-                    ' difference, the minuend is set equal to the subtrahend, giving 0; that
-                    ' value may lie outside the minuend range.
+                    ' difference, one operand is set to the other's shown value,
+                    ' giving 0; that value may lie outside its range.
                     Do 'Loop until the difference is not negative
                         minuendNumber.GeneratedValue = MyMath.Utilities.GetRandomLong( _
                                         minuendMinValue, minuendMaxValue, _
@@ -207,23 +207,33 @@ Public Class AdvancedSubtractionGame
                         subtrahendNumber.GeneratedValue = MyMath.Utilities.GetRandomLong( _
                                         subtrahendMinValue, subtrahendMaxValue, _
                                         subtrahendDistribution, subtrahendRanges)
-                        If minuendNumber.GeneratedValue - subtrahendNumber.GeneratedValue >= 0 Then Exit Do
-                        If attempts = 100 Then minuendNumber.GeneratedValue = subtrahendNumber.GeneratedValue
+                        If CheckedValue(minuendNumber, Minuend.Round) - CheckedValue(subtrahendNumber, Subtrahend.Round) >= 0 Then Exit Do
+                        If attempts = 100 Then
+                            If Minuend.Round = True AndAlso Subtrahend.Round = False Then
+                                subtrahendNumber.GeneratedValue = CLng(CheckedValue(minuendNumber, True))
+                            Else
+                                minuendNumber.GeneratedValue = CLng(CheckedValue(subtrahendNumber, Subtrahend.Round))
+                            End If
+                        End If
                         attempts += 1
                     Loop While attempts <= 100
                     minuendNumber.DecimalPlaces = decimalPlaces(MyMath.Utilities.GetDecimalCounter())
                     Dim multiplier As Decimal = CDec(Math.Pow(0.1, minuendNumber.DecimalPlaces))
-                    Dim minuendValue As Decimal = CDec(minuendNumber.GeneratedValue) * multiplier
+                    Dim minuendValue As Decimal = CheckedValue(minuendNumber, Minuend.Round) * multiplier
                     Dim subtrahendValue As Decimal
+                    decimalAttempts = 0
                     ' Only the subtrahend's places are redrawn; the minuend's scaled value
                     ' stays fixed. Example: minuend 45 at one place is 4.5, so subtrahend 30
                     ' at zero places, worth 30, is redrawn.
                     Do 'Loop until the subtrahend is not larger than the minuend
                         subtrahendNumber.DecimalPlaces = decimalPlaces(MyMath.Utilities.GetDecimalCounter())
                         multiplier = CDec(Math.Pow(0.1, subtrahendNumber.DecimalPlaces))
-                        subtrahendValue = CDec(subtrahendNumber.GeneratedValue) * multiplier
+                        subtrahendValue = CheckedValue(subtrahendNumber, Subtrahend.Round) * multiplier
                         decimalAttempts += 1
-                        If decimalAttempts = 50 Then Exit Do
+                        If decimalAttempts >= 50 Then
+                            subtrahendNumber.DecimalPlaces = minuendNumber.DecimalPlaces
+                            Exit Do
+                        End If
                     Loop While subtrahendValue > minuendValue
                 Else
                     ' With negatives allowed, both operands and their places are drawn
@@ -237,8 +247,8 @@ Public Class AdvancedSubtractionGame
                     minuendNumber.DecimalPlaces = decimalPlaces(MyMath.Utilities.GetDecimalCounter())
                     subtrahendNumber.DecimalPlaces = decimalPlaces(MyMath.Utilities.GetDecimalCounter())
                 End If
-                ' The non-negative checks above use GeneratedValue before rounding; rounding
-                ' is applied later in FormatNumbers.
+                ' The non-negative checks above compare the values as they will be rounded;
+                ' rounding is applied later in FormatNumbers.
                 minuendNumber.Rounded = Minuend.Round
                 subtrahendNumber.Rounded = Subtrahend.Round
                 minuendNumber.Currency = Currency
@@ -282,6 +292,10 @@ Public Class AdvancedSubtractionGame
             number.SetDecimalFormatting()
         Next
     End Sub
+    Private Shared Function CheckedValue(ByVal number As MyMath.Number, ByVal round As Boolean) As Decimal
+        If round = True Then Return CDec(MyMath.Utilities.RoundToHighestValue(number.GeneratedValue))
+        Return CDec(number.GeneratedValue)
+    End Function
     Private Sub CalculateSolution(ByVal numberGroup As MyMath.NumberGroup)
         numberGroup.Solution.DecimalValue = numberGroup.Numbers.Item(0).DecimalValue - numberGroup.Numbers.Item(1).DecimalValue
         ' The answer's places come from the difference itself, without padding: 4.5 - 1.25 =

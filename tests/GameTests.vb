@@ -55,7 +55,8 @@ Public Class GameTests
 
     ''' <summary>
     ''' Options changed in the options pane regenerate the data: Basic Addition's number of items
-    ''' and first addend's range; Telling Time's clock face, AM/PM and interval.
+    ''' and first addend's range; Telling Time's clock face, AM/PM and interval; Advanced
+''' Subtraction's rounded minuend, which keeps the differences from going negative.
     ''' </summary>
     <Fact>
     Public Sub OptionsChangedInTheOptionsPaneChangeWhatGenerateProduces()
@@ -80,6 +81,17 @@ Public Class GameTests
                    Assert.Equal(30, items.Count)
                    Assert.All(items, Sub(i) Assert.Matches("^<clock>(\d+)\|(0|15|30|45)\|4\|1</clock>$", i.Tag))
                    Assert.All(items, Sub(i) Assert.EndsWith(If(CInt(i.Tag.Substring(7).Split("|"c)(0)) < 12, " AM", " PM"), i.Answer))
+                   CloseChangedGame(doc)
+
+                   ' A rounded minuend of 100 to 149 shows 100, below every subtrahend of 120 to 130.
+                   doc = Workspace.NewGame("Advanced Subtraction")
+                   grid = doc.MyDataView.MyPropertyGrid
+                   SetOption(grid, 149L, "Minuend", "Range High")
+                   SetOption(grid, 100L, "Minuend", "Range Low")
+                   SetOption(grid, True, "Minuend", "Round")
+                   SetOption(grid, 130L, "Subtrahend", "Range High")
+                   SetOption(grid, 120L, "Subtrahend", "Range Low")
+                   Assert.All(GridItems(doc), Sub(i) Assert.Equal("100 - 100 = => 0", i.Clue & " => " & i.Answer))
                    CloseChangedGame(doc)
                End Sub)
         Assert.True(Ui.AllAnswered())
