@@ -186,6 +186,7 @@ Public Class MyLine
             MyPen = New Pen(Me.Color, width)
 
             myGraphics.DrawLine(MyPen, x1, y1, x2, y2)
+            MyPen.Dispose()
 
         End If
     End Sub
