@@ -185,7 +185,7 @@ Public Class CallPage
     End Sub
 
     Public Sub Draw(ByVal objGraphics As System.Drawing.Graphics, ByVal zoom As Single, ByVal leftOffset As Integer, ByVal topOffset As Integer, ByVal drawToPrinter As Boolean)
-        Dim objStringFormat As New StringFormat
+        Dim objStringFormat As StringFormat
         Dim objTextFormat As New StringFormat
 
         ' Clear the image.
@@ -233,6 +233,8 @@ Public Class CallPage
         If (drawToPrinter AndAlso MyGlobalVariables.Evaluation) Then
             Me.DrawEvaluationBanner(objGraphics, leftOffset, topOffset, zoom)
         End If
+
+        objTextFormat.Dispose()
     End Sub
 
 
