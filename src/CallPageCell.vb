@@ -141,6 +141,7 @@ Public Class CallPageCell
         Dim rightX() As Single = New Single() {(Me.Left + Me.Width) * zoom - leftOffset, (Me.Left + Me.Width) * zoom - leftOffset}
         Dim rightY() As Single = New Single() {Me.Top * zoom - topOffset, (Me.Top + Me.Height) * zoom - topOffset}
         myGraphics.DrawLine(myPen, rightX(0), rightY(0), rightX(1), rightY(1))
+        myPen.Dispose()
     End Sub
 
     ' IDisposable
