@@ -58,6 +58,7 @@ Public Class CallPageCheckCell
 
         rect = New Rectangle(x, y, rectWidth, rectHeight)
         myGraphics.DrawRectangle(linePen, rect)
+        linePen.Dispose()
 
         Return
     End Sub
