@@ -143,8 +143,7 @@ Public Class CallPageRow
         Next
         Me.Height = intHeight
 
-        ' --- Add the padding to the height.
-        Me.Height = Me.Height + (Me.PaddingTop + Me.PaddingBottom)
+        ' --- Each cell height already includes the padding, so nothing more is added here.
 
     End Sub
 
@@ -415,6 +414,7 @@ Public Class CallPageRow
         y1 = ((Me.Top + Me.Height) * zoom) - topOffset
         y2 = ((Me.Top + Me.Height) * zoom) - topOffset
         myGraphics.DrawLine(linePen, x1, y1, x2, y2)
+        linePen.Dispose()
 
     End Sub
 
