@@ -159,7 +159,10 @@ Public Class CallPageTextCell
 
                 ' Draw the text string.
                 myGraphics.DrawString(Me.Text, currentFont, currentSolidBrush, destinationRectangle, objAlteredStringFormat)
+                currentSolidBrush.Dispose()
+                currentFont.Dispose()
             End If
+            objAlteredStringFormat.Dispose()
         End If
 
     End Sub
