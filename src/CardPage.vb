@@ -187,7 +187,7 @@ Public Class CardPage
     ''' so that it lies over everything else.
     ''' </summary>
     Public Sub Draw(ByVal objGraphics As Graphics, ByVal zoom As Single, ByVal leftOffset As Integer, ByVal topOffset As Integer, ByVal drawToPrinter As Boolean)
-        Dim stringFormat As New StringFormat
+        Dim stringFormat As StringFormat
         Dim hasCards As Boolean
         objGraphics.Clear(Color.White)
 
