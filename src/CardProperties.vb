@@ -402,6 +402,7 @@ Public Class FreeCellProperties
   Protected Overridable Sub Dispose(ByVal disposing As Boolean)
     If Not Me.disposedValue Then
       If disposing Then
+        If _font IsNot Nothing Then _font.Dispose()
       End If
     End If
     Me.disposedValue = True
