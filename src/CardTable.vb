@@ -49,7 +49,10 @@ Public Class CardHeaderProperties
             Return _headerFont
         End Get
         Set(ByVal value As Font)
-            ' A font assigned here is disposed with this object.
+            ' A font assigned here is disposed when replaced or with this object.
+            If _headerFont IsNot Nothing AndAlso _headerFont IsNot value Then
+                _headerFont.Dispose()
+            End If
             _headerFont = value
 
             If _headerFont IsNot Nothing Then
@@ -276,6 +279,8 @@ Public Class CardTable
         ' Fill comes before the outline so the border stays on top of the background.
         myGraphics.FillRectangle(myBrush, leftStart, topStart, w, h)
         myGraphics.DrawRectangle(myPen, leftStart, topStart, w, h)
+        myBrush.Dispose()
+        myPen.Dispose()
 
         Dim x, y, offset As Integer
         Dim X1, Y1, X2, Y2 As Single
@@ -307,6 +312,7 @@ Public Class CardTable
             Y2 = ((Me.GridTop + Me.GridHeight) * zoom) - topOffset
             myGraphics.DrawLine(myPen, X1, Y1, X2, Y2)
         Next
+        myPen.Dispose()
 
         ' The header and cells are drawn after the lines so their text is not covered.
         If Me.Header IsNot Nothing Then
