@@ -224,6 +224,7 @@ Public Class CardTableCell
                     Exit While
                 End If
 
+                If textFont IsNot Me.MyFont Then textFont.Dispose()
                 textFont = New Font(Me.MyFont.Name, myFontSize, Me.MyFont.Style)
             End While
         End If
@@ -238,6 +239,11 @@ Public Class CardTableCell
         Dim myBrush As SolidBrush = New SolidBrush(Me.FontColor)
 
         myGraphics.DrawString(myText, myDrawFont, myBrush, myRectangle, myDrawFormat)
+
+        myBrush.Dispose()
+        myDrawFormat.Dispose()
+        myDrawFont.Dispose()
+        If textFont IsNot Me.MyFont Then textFont.Dispose()
 
     End Sub
 
@@ -458,6 +464,7 @@ Public Class CardTableCell
         myFontSize = 20
 
         Do While StringUtilities.GetBufferedStringWidth(amPM, textFont) > myDiameter / 4
+            If myFontSize <= 1 Then Exit Do
             myFontSize = CSng(myFontSize - 0.75)
 
             ' The size never goes below 1.
@@ -465,6 +472,7 @@ Public Class CardTableCell
                 myFontSize = 1
             End If
 
+            If textFont IsNot Me.MyFont Then textFont.Dispose()
             textFont = New Font(Me.MyFont.Name, myFontSize, Me.MyFont.Style)
         Loop
 
@@ -486,6 +494,9 @@ Public Class CardTableCell
 
         myBrush.Dispose()
         myDrawFont.Dispose()
+        myAmPMFont.Dispose()
+        myDrawFormat.Dispose()
+        If textFont IsNot Me.MyFont Then textFont.Dispose()
     End Sub
 
     ''' <summary>
