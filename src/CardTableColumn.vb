@@ -38,6 +38,7 @@ Public Class CardTableColumn
     Protected Overridable Sub Dispose(ByVal disposing As Boolean)
         If Not Me.disposedValue Then
             If disposing Then
+                Me.Cells.Dispose()
             End If
         End If
         Me.disposedValue = True
