@@ -62,6 +62,9 @@ Public Class CardTableHeader
         myDrawFormat.Alignment = StringAlignment.Center
         myDrawFormat.LineAlignment = StringAlignment.Near
         myGraphics.DrawString(Me.HeaderText, myDrawFont, myBrush, myRectangle, myDrawFormat)
+        myBrush.Dispose()
+        myDrawFormat.Dispose()
+        myDrawFont.Dispose()
     End Sub
 #End Region
 
