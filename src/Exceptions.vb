@@ -119,7 +119,6 @@ Module Exceptions
         Dim iCount As Integer
         Dim exInner As Exception
         Dim tempInnerException As String
-        Dim sb As Text.StringBuilder
 
         Dim tempStackTrace As String = String.Empty
         Try
@@ -132,7 +131,37 @@ Module Exceptions
             Return String.Empty
         End Try
 
-        sb = New Text.StringBuilder
+        exInner = ex.InnerException
+        tempInnerException = String.Empty
+        Do Until exInner Is Nothing
+            iCount += 1
+            ' Inner exceptions are numbered from 1, outermost first.
+            tempInnerException &= String.Format(Globalization.CultureInfo.InvariantCulture, "INNER EXCEPTION {0}: {1}{2}", CStr(iCount), exInner.GetType(), vbCrLf)
+            tempInnerException &= String.Format(Globalization.CultureInfo.InvariantCulture, "INNER EXCEPTION MESSAGE: {0}{1}", exInner.Message, vbCrLf)
+            tempInnerException &= String.Format(Globalization.CultureInfo.InvariantCulture, "INNER EXCEPTION SOURCE: {0}{1}", exInner.Source(), vbCrLf)
+            tempInnerException &= String.Format(Globalization.CultureInfo.InvariantCulture, "INNER EXCEPTION STACK: {0}{1}{1}", StripStackTrace(exInner), vbCrLf)
+            exInner = exInner.InnerException
+            ' At most 10 levels are listed, and any deeper ones are left out.
+            If iCount = 10 Then
+                Exit Do
+            End If
+        Loop
+
+        Return tempInnerException
+    End Function
+
+    ''' <summary>
+    ''' Returns the stack trace of one exception with internal file paths removed.
+    ''' </summary>
+    Private Function StripStackTrace(ByVal exLevel As Exception) As String
+        Dim tempStackTrace As String = String.Empty
+        Try
+            tempStackTrace = exLevel.StackTrace
+        Catch exAccess As AccessViolationException
+            Return "AccessViolationException"
+        End Try
+
+        Dim sb As New Text.StringBuilder
         Dim slashIndex, colonIndex, loopCheck As Integer
         If tempStackTrace <> String.Empty Then
             'Remove all internal file paths from StackTrace
@@ -144,7 +173,7 @@ Module Exceptions
                         tempStackTrace = tempStackTrace.Substring(slashIndex, tempStackTrace.Length - slashIndex)
                     End If
                     colonIndex = tempStackTrace.IndexOf(":", StringComparison.OrdinalIgnoreCase)
-                    If colonIndex <> -1 Then
+                    If colonIndex <> -1 AndAlso slashIndex <> -1 Then
                         tempStackTrace = tempStackTrace.Substring(colonIndex, tempStackTrace.Length - colonIndex)
                     End If
                     If tempStackTrace.IndexOfAny("\") = -1 Then
@@ -155,30 +184,13 @@ Module Exceptions
                 Loop While tempStackTrace.IndexOfAny("\") > 0
             Catch exNull As ArgumentNullException
                 sb.Length = 0 'If something goes wrong just show the entire StackTrace
-                sb.Append(ex.InnerException.StackTrace)
+                sb.Append(exLevel.StackTrace)
             Catch exOutOfRange As ArgumentOutOfRangeException
                 sb.Length = 0 'If something goes wrong just show the entire StackTrace
-                sb.Append(ex.InnerException.StackTrace)
+                sb.Append(exLevel.StackTrace)
             End Try
         End If
-
-        exInner = ex.InnerException
-        tempInnerException = String.Empty
-        Do Until exInner Is Nothing
-            iCount += 1
-            ' Inner exceptions are numbered from 1, outermost first.
-            tempInnerException &= String.Format(Globalization.CultureInfo.InvariantCulture, "INNER EXCEPTION {0}: {1}{2}", CStr(iCount), exInner.GetType(), vbCrLf)
-            tempInnerException &= String.Format(Globalization.CultureInfo.InvariantCulture, "INNER EXCEPTION MESSAGE: {0}{1}", exInner.Message, vbCrLf)
-            tempInnerException &= String.Format(Globalization.CultureInfo.InvariantCulture, "INNER EXCEPTION SOURCE: {0}{1}", exInner.Source(), vbCrLf)
-            tempInnerException &= String.Format(Globalization.CultureInfo.InvariantCulture, "INNER EXCEPTION STACK: {0}{1}{1}", sb, vbCrLf)
-            exInner = exInner.InnerException
-            ' At most 10 levels are listed, and any deeper ones are left out.
-            If iCount = 10 Then
-                Exit Do
-            End If
-        Loop
-
-        Return tempInnerException
+        Return sb.ToString
     End Function
 
 End Module
