@@ -55,7 +55,6 @@ Friend Class FormExceptions
         ' returns.
         Cursor.Current = Cursors.WaitCursor
         Me.SendReport()
-        Me.Close()
         Cursor.Current = Cursors.Default
     End Sub
 
@@ -120,7 +119,10 @@ Friend Class FormExceptions
             End If
             report.DefaultMsg = "Thank you."
             report.Submit()
+            Me.Close()
         Catch ex As BugReportSubmitException
+            Cursor.Current = Cursors.Default
+            Utilities.ShowInfoMessage(Me, "The error report could not be sent.")
         End Try
     End Sub
 

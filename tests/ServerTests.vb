@@ -39,7 +39,7 @@ Public Class ServerTests
     ''' <summary>
     ''' An error raised through the main window's testing dialog reaches FormExceptions; Send puts the
     ''' report with the user's note and e-mail in the server's folder, and "NoEmailAddress" when the
-    ''' e-mail is left empty.
+    ''' e-mail is left empty; when the server can't be reached, Send says so and the report stays open.
     ''' </summary>
     <Fact>
     Public Sub ErrorReportReachesServer()
@@ -66,6 +66,29 @@ Public Class ServerTests
                            Assert.Contains("ADDITIONAL INFO FROM USER: Clicked Testing.", report)
                            Assert.Matches("STACK: .*FormWorkspace\.ButtonItemTesting_Click", report)
                        Next
+
+                       ' With the server gone, Send says so and leaves the report open to copy or send again.
+                       server.Kill()
+                       server.WaitForExit()
+                       Dim seen As New List(Of String)
+                       Dim stillOpen As Boolean
+                       Ui.Answer(Of FormApplicationTesting)(Sub(d) d.CheckBoxGenerateError.Checked = True, DialogResult.OK)
+                       Ui.AnswerMessage("OK", seen)
+                       Ui.Answer(Function(f)
+                                     Dim d = TryCast(f, FormExceptions)
+                                     If d Is Nothing Then Return False
+                                     ' Clicked after this answer returns, so that the message box it opens is answered.
+                                     d.BeginInvoke(Sub()
+                                                       d.ButtonSend.PerformClick()
+                                                       stillOpen = d.Visible
+                                                       d.Close()
+                                                   End Sub)
+                                     Return True
+                                 End Function)
+                       Ui.Run(Sub() Workspace.Main().ButtonItemTesting.RaiseClick())
+                       Assert.True(Ui.AllAnswered())
+                       Assert.Equal({"The error report could not be sent."}, seen)
+                       Assert.True(stillOpen)
                    End Sub)
     End Sub
 
