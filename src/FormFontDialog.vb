@@ -1,5 +1,6 @@
 Public Class FormFontDialog
     Private m_blockOnFormLoad As Boolean
+    Private m_sampleFont As Font
     Private _myFont As Font
     Private _myColor As Color
     Private _hideColorOption As Boolean
@@ -118,6 +119,7 @@ Public Class FormFontDialog
         If fam.IsStyleAvailable(FontStyle.Italic) And fam.IsStyleAvailable(FontStyle.Bold) Then
             ComboBoxExStyles.Items.Add(FontStyle.Bold.ToString + ", " + FontStyle.Italic.ToString)
         End If
+        fam.Dispose()
 
 
         ' Re-select the old style the ComboBox.
@@ -166,14 +168,18 @@ Public Class FormFontDialog
 
         ' Set up the label.
         Dim texFont As Font = Nothing
+        Dim oldSampleFont As Font = m_sampleFont
+        m_sampleFont = Nothing
         Try
             ' An unknown family or a style the family lacks throws ArgumentException, so the
             ' preview falls back to the default text font at the same size.
             texFont = New Font(fontName, size, style)
+            m_sampleFont = texFont
         Catch ex As ArgumentException
             texFont = FontUtilities.GetDefaultTextFont(size)
         End Try
         LabelSampleText.Font = texFont
+        If oldSampleFont IsNot Nothing Then oldSampleFont.Dispose()
         ' MyFont follows every preview, not only the one accepted with OK.
         MyFont = texFont
         LabelSampleText.ForeColor = MyColor
