@@ -221,6 +221,7 @@ Public Class FormHeaderFooter
         If fFamily.IsStyleAvailable(FontStyle.Italic) And fFamily.IsStyleAvailable(FontStyle.Bold) = True Then
             Me.ComboBoxExStyles.Items.Add(FontStyle.Bold.ToString & ", " & FontStyle.Italic.ToString)
         End If
+        fFamily.Dispose()
 
         For i = 0 To Me.ComboBoxExStyles.Items.Count - 1
             If Me.ComboBoxExStyles.Items.Item(i).ToString = sText Then
