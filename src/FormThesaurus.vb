@@ -38,6 +38,8 @@ Public Class FormThesaurus
                 offsetIndex = newTerm.Value.IndexOf("]", StringComparison.OrdinalIgnoreCase) + 2
                 If offsetIndex < newTerm.Value.Length() Then
                     meaning = newTerm.Value.Substring(offsetIndex) + " (" + newTerm.WordType.ToLower(System.Globalization.CultureInfo.CurrentCulture) + ")"
+                Else
+                    meaning = "(" + newTerm.WordType.ToLower(System.Globalization.CultureInfo.CurrentCulture) + ")"
                 End If
             Else
                 meaning = newTerm.Value + " (" + newTerm.WordType.ToLower(System.Globalization.CultureInfo.CurrentCulture) + ")"
@@ -50,6 +52,7 @@ Public Class FormThesaurus
 
     Private Sub ListBoxMeaningsSelectedIndexChanged(sender As Object, e As EventArgs) Handles ListBoxMeanings.SelectedIndexChanged
         Dim selectedMeaningIndex As Integer = ListBoxMeanings.SelectedIndex
+        If selectedMeaningIndex < 0 Then Return
         Dim selectedTerm As Term = myTerms.Item(selectedMeaningIndex)
 
         ' The data source must be cleared before Items.Clear, because Items cannot be changed
