@@ -36,10 +36,12 @@ Public Class FormUpdate
         Try
             'Check online for updates
             Dim doc As String
-            Dim wr As System.Net.WebClient = New System.Net.WebClient
-            Dim stream As System.IO.StreamReader = New System.IO.StreamReader(wr.OpenRead(New Uri("http://www.vendor.example/common/versions/schoolhousebingo.txt")))
-            doc = stream.ReadToEnd
-            stream.Close()
+            Using wr As System.Net.WebClient = New System.Net.WebClient
+                Using stream As System.IO.StreamReader = New System.IO.StreamReader(wr.OpenRead(New Uri("http://www.vendor.example/common/versions/schoolhousebingo.txt")))
+                    doc = stream.ReadToEnd
+                    stream.Close()
+                End Using
+            End Using
 
             If doc <> "" Then
                 Dim onlineversion() As String = Split(doc, ".")
