@@ -139,7 +139,8 @@ Public Class Fraction
       For j As Integer = 0 To 4
         For i As Integer = num To 2 Step -1
           If num Mod i = 0 AndAlso den Mod i = 0 Then
-            num = num - 1
+            num = num \ i
+            den = den \ i
           End If
         Next
       Next
@@ -213,7 +214,11 @@ Public Class Fraction
       Dim decResult As Decimal
 
       ' Calculate the decimal value
-      decResult = New Decimal(num / den)
+      If num = 0 Then
+        decResult = Decimal.Zero
+      Else
+        decResult = New Decimal(num / den)
+      End If
       decResult = decResult + whl
       Return decResult
 
@@ -308,7 +313,7 @@ Public Class Fraction
   ''' <summary>
   ''' Both sides become improper fractions over the product of their denominators, and the result
   ''' has whl 0 and is not reduced. Example: 1 1/2 - 1/3 gives 9/6 - 2/6 = 7/6. A zero denominator
-  ''' throws DivideByZeroException from the integer division.
+  ''' counts as 1.
   ''' </summary>
   Public Overloads Shared Operator -(ByVal fraction1 As Fraction, ByVal fraction2 As Fraction) As Fraction
     Dim f1 As Fraction
@@ -539,7 +544,7 @@ Public Class Fraction
     ' fractional parts, after getting common denominators
 
     ' First get the LCM (Least Common Multiple) of the two denominators
-    If f1.den <> f2.den Then
+    If f1.den <> f2.den AndAlso f1.num <> 0 AndAlso f2.num <> 0 Then
 
       ' Example: 1/4 against 1/6 uses 24 as the common denominator, giving 6 against 4.
       lcm = f1.den * f2.den
@@ -594,7 +599,7 @@ Public Class Fraction
     ' fractional parts, after getting common denominators
 
     ' First get the LCM (Least Common Multiple) of the two denominators
-    If f1.den <> f2.den Then
+    If f1.den <> f2.den AndAlso f1.num <> 0 AndAlso f2.num <> 0 Then
 
       ' Example: 1/4 against 1/6 uses 24 as the common denominator, giving 6 against 4, so the
       ' result is 1.
@@ -648,7 +653,7 @@ Public Class Fraction
     ' fractional parts, after getting common denominators
 
     ' First get the LCM (Least Common Multiple) of the two denominators
-    If f1.den <> f2.den Then
+    If f1.den <> f2.den AndAlso f1.num <> 0 AndAlso f2.num <> 0 Then
 
       ' Example: 1/6 against 1/4 uses 24 as the common denominator, giving 4 against 6, so 1/6
       ' is smaller.
@@ -675,7 +680,7 @@ Public Class Fraction
     If fraction1 Is Nothing Then Throw New ArgumentNullException("fraction1")
     If fraction2 Is Nothing Then Throw New ArgumentNullException("fraction2")
 
-    If fraction1 = fraction2 Or fraction1 < fraction2 Then
+    If Compare(fraction1, fraction2) <= 0 Then
       Return True
     Else
       Return False
@@ -688,7 +693,7 @@ Public Class Fraction
     If fraction1 Is Nothing Then Throw New ArgumentNullException("fraction1")
     If fraction2 Is Nothing Then Throw New ArgumentNullException("fraction2")
 
-    If fraction1 = fraction2 Or fraction1 > fraction2 Then
+    If Compare(fraction1, fraction2) >= 0 Then
       Return True
     Else
       Return False
@@ -714,14 +719,18 @@ Public Class Fraction
   ''' </summary>
   Private Shared Function MixedNumberToImproperFraction(ByVal frac As Fraction) As Fraction
     Dim numerator As Integer
+    Dim denominator As Integer = frac.Denominator
+
+    ' A denominator of 0 marks a whole number only
+    If denominator = 0 Then denominator = 1
 
     If frac.WholeNumber > 0 Then
-      numerator = frac.WholeNumber * frac.Denominator + frac.Numerator
+      numerator = frac.WholeNumber * denominator + frac.Numerator
     Else
       numerator = frac.Numerator
     End If
 
-    Return New Fraction(numerator, frac.Denominator, 0)
+    Return New Fraction(numerator, denominator, 0)
 
   End Function
   ''' <summary>
