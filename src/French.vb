@@ -52,7 +52,7 @@ Module French
         datacollection(i).Clue = "blue"
         i += 1
         datacollection(i).Answer = "noir"
-        datacollection(i).Clue = "violet"
+        datacollection(i).Clue = "black"
         i += 1
         datacollection(i).Answer = "blanc"
         datacollection(i).Clue = "white"
@@ -575,7 +575,7 @@ Module French
         datacollection(i).Clue = "this evening"
         i += 1
         datacollection(i).Answer = "hier soir"
-        datacollection(i).Clue = "tonight"
+        datacollection(i).Clue = "last night"
         i += 1
         datacollection(i).Answer = "Où est le bureau?"
         datacollection(i).Clue = "Where is the office?"
