@@ -255,6 +255,8 @@ Public Class MetricMeasuresGame : Inherits Game
             Next
 
         End If
+
+        measuresSelector.Dispose()
     End Sub
 
     Private Sub LoadMeasures()
