@@ -343,6 +343,7 @@ Public Class MyPropertyGridCollection
         ' When the selection is already at the right bound, nothing is moved.
         If treeStart <> treeStart.RightBound Then
             treeStart.MoveNext()
+            Me.SelectProperty(treeStart)
         End If
 
     End Sub
