@@ -198,6 +198,7 @@ Public Class PageHeader
             For Each label As TextLabel In Me.m_labels
                 label.Draw(myGraphics, zoom, leftOffset, topOffset, stringFormat)
             Next
+            stringFormat.Dispose()
         End If
     End Sub
 
