@@ -192,7 +192,7 @@ Friend Module CountriesCapitals
         datacollection(j).Answer = "San Marino"
         j += 1
         datacollection(j).Clue = "Sao Tome and Principe"
-        datacollection(j).Answer = "Castries"
+        datacollection(j).Answer = "Sao Tome"
         j += 1
         datacollection(j).Clue = "Saudi Arabia"
         datacollection(j).Answer = "Riyadh"
