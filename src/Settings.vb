@@ -606,6 +606,7 @@ Public Class ApplicationSettings
             doc.Load(fs)
 
         Catch exc As XmlException
+            fs.Close()
             Exit Sub
 
         End Try
