@@ -45,7 +45,7 @@ Friend Module StringUtilities
         ' A missing font gives 0 rather than an exception.
         If objFont Is Nothing Then Return 0
 
-        Dim myStringFormat As New StringFormat
+        Dim myStringFormat As StringFormat
         Dim myPointF As PointF
         Dim mySizeF As SizeF
 
@@ -85,7 +85,7 @@ Friend Module StringUtilities
                                     ByVal intWidth As Integer) As Integer
         ' This function has no check for a missing font. The wrap width lets long text grow
         ' taller instead of wider.
-        Dim myStringFormatW As New StringFormat
+        Dim myStringFormatW As StringFormat
         myStringFormatW = StringFormat.GenericDefault
 
         ' Use a system-provided default smoothing mode to measure the strings.
@@ -109,7 +109,7 @@ Friend Module StringUtilities
     Public Function GetBufferedStringWidth(ByVal strText As String, ByVal objFont As Font) As Integer
         If objFont Is Nothing Then Return 0
 
-        Dim myStringFormat As New StringFormat()
+        Dim myStringFormat As StringFormat
         Dim myPointF As PointF
         Dim mySizeF As SizeF
 
@@ -144,7 +144,7 @@ Friend Module StringUtilities
     Public Function GetNonBufferedStringWidth(ByVal strText As String, ByVal objFont As Font) As Integer
         If objFont Is Nothing Then Return 0
 
-        Dim myStringFormat As New StringFormat
+        Dim myStringFormat As StringFormat
         Dim mySizeF As SizeF
 
         myStringFormat = StringFormat.GenericDefault
