@@ -241,7 +241,7 @@ Public Class SubtractionGame
                         Else
                             ' The minuend is at or above the subtrahend's high end. For example,
                             ' minuend 15 with high end 9 gives a subtrahend range of 6 to 9.
-                            numberTwoLowAdjusted = CInt(number1.GeneratedValue - numberTwoHigh)
+                            numberTwoLowAdjusted = NumberSet.CheckMinValue(CInt(number1.GeneratedValue - numberTwoHigh), numberTwoHigh)
                             numberTwoHighAdjusted = numberTwoHigh
                         End If
 
