@@ -409,7 +409,7 @@ Module Synonyms
         datacollection(i).Answer = "shorten"
         i += 1
         datacollection(i).Clue = "abridged"
-        datacollection(i).Answer = " brief"
+        datacollection(i).Answer = "brief"
         i += 1
         datacollection(i).Clue = "abrupt"
         datacollection(i).Answer = "sudden"
@@ -1439,7 +1439,7 @@ Module Synonyms
         datacollection(i).Answer = "gasp"
         i += 1
         datacollection(i).Clue = "panicky"
-        datacollection(i).Answer = "publication"
+        datacollection(i).Answer = "nervous"
         i += 1
         datacollection(i).Clue = "pandemonium"
         datacollection(i).Answer = "noise"
