@@ -474,10 +474,12 @@ Public Class UCallView
                 Next
                 listBox1.Sorted = True
                 For index = 0 To numberOfItems - 1
+                    Dim used As New System.Collections.Generic.List(Of Integer)()
                     For i = 0 To listBox1.Items.Count - 1
                         For j = 0 To dataItems.Count - 1
                             gameDataItem = dataItems.Item(j)
-                            If gameDataItem.Answer = listBox1.Items.Item(i).ToString Then
+                            If gameDataItem.Answer = listBox1.Items.Item(i).ToString AndAlso Not used.Contains(j) Then
+                                used.Add(j)
                                 callItem = New CallItem(gameDataItem.Answer, gameDataItem.Clue, gameDataItem.Picture, gameDataItem.SelectedColumn, id)
                                 callItems.Add(callItem)
                                 id += 1
@@ -492,10 +494,12 @@ Public Class UCallView
                 Next
                 listBox1.Sorted = True
                 For index = 0 To numberOfItems - 1
+                    Dim used As New System.Collections.Generic.List(Of Integer)()
                     For i = 0 To listBox1.Items.Count - 1
                         For j = 0 To dataItems.Count - 1
                             gameDataItem = dataItems.Item(j)
-                            If gameDataItem.Clue = listBox1.Items.Item(i).ToString Then
+                            If gameDataItem.Clue = listBox1.Items.Item(i).ToString AndAlso Not used.Contains(j) Then
+                                used.Add(j)
                                 callItem = New CallItem(gameDataItem.Answer, gameDataItem.Clue, gameDataItem.Picture, gameDataItem.SelectedColumn, id)
                                 callItems.Add(callItem)
                                 id += 1
@@ -637,6 +641,7 @@ Public Class UCallView
                     MyProperties.CallFont = dialog.MyFont
                 End If
         End Select
+        dialog.Dispose()
 
         Me.Focus()
 
@@ -713,7 +718,7 @@ Public Class UCallView
                     ' Compare string representation of enum paper size
                     If paper.Kind.ToString = MyProperties.PageSettings.PaperName.Trim Then
                         ' Compare paper size
-                        MyPrintDocument.PrinterSettings.DefaultPageSettings.PaperSize = paper
+                        MyPrintDocument.DefaultPageSettings.PaperSize = paper
                         printerFound = True
                         ' The kind matched but the saved dimensions differ. The sizeChanged branch
                         ' below then replaces the matched paper with a custom PaperSize built from
@@ -733,13 +738,13 @@ Public Class UCallView
                 ' No installed paper of this kind, or no usable printer. A custom PaperSize built
                 ' from the saved name and dimensions keeps the layout at the saved size.
                 Dim paperSize As New PaperSize(MyProperties.PageSettings.PaperName, MyProperties.PageSettings.PaperWidth, MyProperties.PageSettings.PaperHeight)
-                MyPrintDocument.PrinterSettings.DefaultPageSettings.PaperSize = paperSize
+                MyPrintDocument.DefaultPageSettings.PaperSize = paperSize
             End If
 
             'If paper size modified then assign design paper size to the default page settings
             If sizeChanged = True Then
                 Dim paperSize As New PaperSize(MyProperties.PageSettings.PaperName, MyProperties.PageSettings.PaperWidth, MyProperties.PageSettings.PaperHeight)
-                MyPrintDocument.PrinterSettings.DefaultPageSettings.PaperSize = paperSize
+                MyPrintDocument.DefaultPageSettings.PaperSize = paperSize
             End If
 
             ' Orientation and margins go onto both the printer's page settings and the document's
@@ -943,7 +948,10 @@ Public Class UCallView
 
         PictureBoxCallView.Width = CType(width * zoomRatio, Integer)
         PictureBoxCallView.Height = CType(height * zoomRatio, Integer)
+        Dim oldImage As System.Drawing.Image = PictureBoxCallView.Image
+        If MyGraphics IsNot Nothing Then MyGraphics.Dispose()
         PictureBoxCallView.Image = New System.Drawing.Bitmap(PictureBoxCallView.Width, PictureBoxCallView.Height, System.Drawing.Imaging.PixelFormat.Format32bppRgb)
+        If oldImage IsNot Nothing Then oldImage.Dispose()
         MyGraphics = Graphics.FromImage(PictureBoxCallView.Image)
 
     End Sub
@@ -1182,6 +1190,7 @@ Public Class UCallView
         ' Options are reloaded, shown in the grid, and the calls are regenerated, so a random
         ' order is reshuffled.
         LoadOptions()
+        SetPrinterAndPageSettings()
         Me.MyPropertyGrid.Refresh()
         Generate()
     End Sub

@@ -124,12 +124,15 @@ Public Class OptionsPaneTests
     End Sub
 
     ''' <summary>
-    ''' The call sheet's options (number of call items from its list, columns by up/down) redraw it.
+    ''' The call sheet's options (number of call items from its list, sorted order, columns by up/down)
+''' redraw it.
     ''' </summary>
     <Fact>
     Public Sub CallSheetOptionsRedrawTheCallSheet()
         Ui.Run(Sub()
                    Dim game As UGameDoc = NewGame("Basic Multiplication")
+                   game.TabControlViews.SelectedTabIndex = 1
+                   Assert.True(Row(game.MyCardSheetView.MyPropertyGrid, "Card Items", "Visible Elements").Property.Value.SetValue("Clues"))
                    game.TabControlViews.SelectedTabIndex = 2
                    Dim calls As UCallView = game.MyCallSheetView
                    Dim grid As MyPropertyGridCollection = calls.MyPropertyGrid
@@ -138,6 +141,12 @@ Public Class OptionsPaneTests
 
                    Assert.True(Row(grid, "Call Sheet", "Number of Call Items").Property.Value.SetValue("2 x Active"))
                    Assert.Equal(2 * active, calls.CallItems.Count)
+
+                   ' With clues on the cards, the calls are sorted by answer; products such as 12
+                   ' stand for more than one fact, and each fact is called once per set.
+                   Assert.True(Row(grid, "Call Sheet", "Call Item Order").Property.Value.SetValue("Alphabetical"))
+                   Assert.Equal(2 * active, calls.CallItems.Count)
+                   Assert.All(calls.CallItems.GroupBy(Function(c) c.Clue), Sub(g) Assert.Equal(2, g.Count()))
 
                    grid.PressPropertyUpDown(Row(grid, "Call Sheet", "Number of Columns"), PropertyUpDownEventArgs.UpDownButtons.up)
                    Assert.Equal(3, calls.MyProperties.Columns)
