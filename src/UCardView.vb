@@ -329,6 +329,7 @@ Public Class UCardView
           Me.MyProperties.CardHeader.HeaderFont = fontDialogForm.MyFont
         End If
     End Select
+    fontDialogForm.Dispose()
     Me.Focus()
     ' The view is rebuilt even when the font dialog was cancelled.
     Call BuildView()
@@ -789,7 +790,7 @@ Public Class UCardView
             '--------------------------------------------------------------------------------
             ' Set the default paper size of the page setings.
             '--------------------------------------------------------------------------------
-            Me.MyPrintDocument.PrinterSettings.DefaultPageSettings.PaperSize = p
+            Me.MyPrintDocument.DefaultPageSettings.PaperSize = p
             foundPaperSize = True
             ' The same kind with different stored dimensions means a user size. A custom PaperSize
             ' is built below from the saved name and dimensions.
@@ -811,7 +812,7 @@ Public Class UCardView
       If Not foundPaperSize Then
         Dim customPaperSize As New System.Drawing.Printing.PaperSize(Me.MyProperties.PageSettings.PaperName, _
               Me.MyProperties.PageSettings.PaperWidth, Me.MyProperties.PageSettings.PaperHeight)
-        Me.MyPrintDocument.PrinterSettings.DefaultPageSettings.PaperSize = customPaperSize
+        Me.MyPrintDocument.DefaultPageSettings.PaperSize = customPaperSize
       End If
       '--------------------------------------------------------------------------------
       ' If the paper size can be found but is not the custom size and the user is attempting
@@ -820,7 +821,7 @@ Public Class UCardView
       If foundPaperSizeHasDifferentDimensions Then
         Dim customPaperSize As New System.Drawing.Printing.PaperSize(Me.MyProperties.PageSettings.PaperName, _
               Me.MyProperties.PageSettings.PaperWidth, Me.MyProperties.PageSettings.PaperHeight)
-        Me.MyPrintDocument.PrinterSettings.DefaultPageSettings.PaperSize = customPaperSize
+        Me.MyPrintDocument.DefaultPageSettings.PaperSize = customPaperSize
       End If
       ' Landscape and margins go to both the printer's defaults and the document's own page
       ' settings. BuildCardSheetPages reads the margins from the document's DefaultPageSettings.
@@ -1029,6 +1030,8 @@ Public Class UCardView
     ' and makes drawing very time consuming. Took it down to 24 bits per pixel that
     ' should still be good enough for screen display.
     '--------------------------------------------------------------------------------
+    Dim oldImage As Image = Me.PictureBoxCardView.Image
+    If Me.MyGraphics IsNot Nothing Then Me.MyGraphics.Dispose()
     Me.PictureBoxCardView.Image = New Bitmap(Me.PictureBoxCardView.Width, _
                         Me.PictureBoxCardView.Height, _
                         Imaging.PixelFormat.Format24bppRgb)
@@ -1036,6 +1039,7 @@ Public Class UCardView
     ' Initialize dc to paint on
     '--------------------------------------------------------------------------------
     Me.MyGraphics = Graphics.FromImage(Me.PictureBoxCardView.Image)
+    If oldImage IsNot Nothing Then oldImage.Dispose()
   End Sub
   Public Sub DrawPage(ByVal objGraphics As Graphics)
     Dim zoomFactor As Single
