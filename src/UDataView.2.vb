@@ -316,7 +316,7 @@ Partial Public Class UDataView
                     '---------------------
                     Case "Telling Time"
                         GameGenerator = New TellingTimeGame()
-                        GameGenerator.Name = "Tellling Time"
+                        GameGenerator.Name = "Telling Time"
 
                         '---------------------
                         ' math advanced
