@@ -562,7 +562,9 @@ Handles CommandCopyAnswersToClues.Executed
 
             ' Only the first matching word list element is read; any further ones in the file are
             ' ignored.
-            nodes.MoveNext()
+            If Not nodes.MoveNext() Then
+                Return wordListCollection
+            End If
 
             Dim cParent As XPathNavigator = nodes.Current
 
@@ -662,6 +664,8 @@ Handles CommandCopyAnswersToClues.Executed
                     End If
 
                 Catch ex As IO.IOException
+                    strLine = Nothing
+                    dataLines = Nothing
 
                 Catch ex As OutOfMemoryException
 
