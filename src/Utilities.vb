@@ -20,8 +20,8 @@ Friend Module Utilities
         m_objTimer.AutoReset = False
         AddHandler m_objTimer.Elapsed, AddressOf OnTimedEvent
         m_objTimer.Interval = interval
-        m_objTimer.Enabled = True
         m_TimeElapsed = False
+        m_objTimer.Enabled = True
         Do While m_TimeElapsed = False
             Windows.Forms.Application.DoEvents()
         Loop
@@ -330,6 +330,7 @@ Friend Module Utilities
                 End If
             End If
         Next
+        rtb.Dispose()
         Return labels
     End Function
 
