@@ -28,9 +28,7 @@ Public Class FormUpdate
     ''' </summary>
     Private Sub CheckForUpdates()
         Dim version() As String = Split(Application.ProductVersion, ".")
-        ' This local flag only means an update exists. It is separate from
-        ' MyGlobalVariables.Evaluation.
-        Dim Evaluation As Boolean = False
+        Dim updateAvailable As Boolean = False
         LabelInstalledVersion.Text = "Installed version:   " & Application.ProductVersion
 
         Try
@@ -47,19 +45,19 @@ Public Class FormUpdate
                 Dim onlineversion() As String = Split(doc, ".")
 
                 If CInt(onlineversion(0)) > CInt(version(0)) Then
-                    Evaluation = True
+                    updateAvailable = True
                 Else
                     If CInt(onlineversion(0)) = CInt(version(0)) Then
                         If CInt(onlineversion(1)) > CInt(version(1)) Then
-                            Evaluation = True
+                            updateAvailable = True
                         Else
                             If CInt(onlineversion(1)) = CInt(version(1)) Then
                                 If CInt(onlineversion(2)) > CInt(version(2)) Then
-                                    Evaluation = True
+                                    updateAvailable = True
                                 Else
                                     If CInt(onlineversion(2)) = CInt(version(2)) Then
                                         If CInt(onlineversion(3)) > CInt(version(3)) Then
-                                            Evaluation = True
+                                            updateAvailable = True
                                         End If
                                     End If
                                 End If
@@ -72,7 +70,7 @@ Public Class FormUpdate
                 LabelReleaseDate.Text = "Release date:   " & onlineversion(4)
                 LabelReleaseDate.Visible = True
 
-                If Evaluation = True Then
+                If updateAvailable = True Then
                     LabelUpdateAvailable.Text = "An updated version is available."
                     ButtonGetUpdate.Visible = True
                 Else
