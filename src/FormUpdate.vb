@@ -37,7 +37,6 @@ Public Class FormUpdate
             Using wr As System.Net.WebClient = New System.Net.WebClient
                 Using stream As System.IO.StreamReader = New System.IO.StreamReader(wr.OpenRead(New Uri("http://www.vendor.example/common/versions/schoolhousebingo.txt")))
                     doc = stream.ReadToEnd
-                    stream.Close()
                 End Using
             End Using
 
