@@ -6,7 +6,7 @@ Imports System.Xml.XPath
 Imports ZallaLor.SchoolhouseBingo3.Enumerations
 
 ''' <summary>
-''' The program's own core helpers (issue 3): the math helpers as the games draw from them,
+''' The program's own core helpers: the math helpers as the games draw from them,
 ''' XmlUtilities as the program's classes save and load themselves, and the numeral and rounding
 ''' helpers.
 ''' </summary>

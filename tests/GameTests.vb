@@ -4,7 +4,7 @@ Imports VisualHint.SmartPropertyGrid
 Imports ZallaLor.SchoolhouseBingo3.Enumerations
 
 ''' <summary>
-''' Every game of the new-game list (issue 4), made through the main window's New command, fills
+''' Every game of the new-game list, made through the main window's New command, fills
 ''' the data grid; the math games' options, changed in the options pane, change what Generate
 ''' produces.
 ''' </summary>

@@ -2,7 +2,7 @@ Imports Keyoti.RapidSpell.Grid
 Imports Keyoti.Thesaurus.Windows
 
 ''' <summary>
-''' Issue 7: the spelling check, check-as-you-type and thesaurus of a word list's data view, as a
+''' The spelling check, check-as-you-type and thesaurus of a word list's data view, as a
 ''' user reaches them from a blank word list made in the main window.
 ''' </summary>
 Public Class SpellingTests
