@@ -474,7 +474,7 @@ Public Class UCallView
                 Next
                 listBox1.Sorted = True
                 For index = 0 To numberOfItems - 1
-                    Dim used As New System.Collections.Generic.List(Of Integer)()
+                    Dim used As New List(Of Integer)()
                     For i = 0 To listBox1.Items.Count - 1
                         For j = 0 To dataItems.Count - 1
                             gameDataItem = dataItems.Item(j)
@@ -494,7 +494,7 @@ Public Class UCallView
                 Next
                 listBox1.Sorted = True
                 For index = 0 To numberOfItems - 1
-                    Dim used As New System.Collections.Generic.List(Of Integer)()
+                    Dim used As New List(Of Integer)()
                     For i = 0 To listBox1.Items.Count - 1
                         For j = 0 To dataItems.Count - 1
                             gameDataItem = dataItems.Item(j)
