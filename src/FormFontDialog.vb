@@ -40,7 +40,7 @@ Public Class FormFontDialog
         Me.Font = New Font(currentFont.Name, 9, currentFont.Style)
     End Sub
 
-    Private Sub FormFontFormat_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+    Private Sub FormFontDialog_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         ' Handlers check this flag so that filling the controls below does not rebuild styles or
         ' the sample midway. It must be reset at the end of Load.
         m_blockOnFormLoad = True
@@ -92,7 +92,7 @@ Public Class FormFontDialog
         GroupBoxFont.ForeColor = colour
     End Sub
 
-    Private Sub FormFontFormat_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub FormFontDialog_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles MyBase.FormClosing
         ' Only OK is blocked while the size is invalid; Cancel always closes. Non-numeric text
         ' also blocks OK, with no warning shown.
         If DialogResult = Windows.Forms.DialogResult.OK AndAlso Not FontSizeOk() Then

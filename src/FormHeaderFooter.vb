@@ -38,7 +38,7 @@ Public Class FormHeaderFooter
         EnableDisableControls()
     End Sub
 
-    Private Sub FormDocumentHeaderFooter_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FormHeaderFooter_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
     End Sub
 
     Private Sub SetStyleColors()

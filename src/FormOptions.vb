@@ -42,7 +42,7 @@ Public Class FormOptions
       Help.ShowHelp(Me, Application.StartupPath & FormWorkspace.HelpFile, "ProgramOptions.htm")
    End Sub
 
-   Private Sub FPreferences_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+   Private Sub FormOptions_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
       'Save Reminder 
       ComboBoxBackupInterval.Items.Add("No Reminder")

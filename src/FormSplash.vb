@@ -16,7 +16,7 @@ Public Class FormSplash
 
     '#End Region
 
-    Private Sub FSplash_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub FormSplash_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         ' Set fonts
         LabelApplicationName.Font = FontUtilities.GetSafeFont("Microsoft Sans Serif", 22, FontStyle.Regular)
         LabelVersion.Font = FontUtilities.GetSafeFont("Segoe UI", 9.75, FontStyle.Regular)

@@ -131,7 +131,7 @@ Partial Public Class UDataView
 
     End Sub
 
-    Private Sub UDesignView_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub UDataView_Load(sender As Object, e As EventArgs) Handles Me.Load
         ' From here on, control events and resizes are handled normally.
         m_blockControlEvents = False
         m_isLoading = False

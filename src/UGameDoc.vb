@@ -139,7 +139,7 @@ Public Class UGameDoc
 
     End Sub
 
-    Private Sub UDocument_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub UGameDoc_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
 
     End Sub
