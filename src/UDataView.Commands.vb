@@ -525,12 +525,12 @@ Handles CommandCopyAnswersToClues.Executed
                 Return wordListCollection
             End If
 
-            Dim xmlTextReader As XmlDocument = New XmlDocument
+            Dim document As XmlDocument = New XmlDocument
             ' With no resolver, external entities and DTDs referenced by the file are not fetched.
-            xmlTextReader.XmlResolver = Nothing
+            document.XmlResolver = Nothing
 
             Try
-                xmlTextReader.Load(fileStream)
+                document.Load(fileStream)
             Catch ex As XmlException
                 Return wordListCollection
 
@@ -538,7 +538,7 @@ Handles CommandCopyAnswersToClues.Executed
                 Return wordListCollection
             End Try
 
-            Dim nav As XPathNavigator = xmlTextReader.CreateNavigator
+            Dim nav As XPathNavigator = document.CreateNavigator
             If nav Is Nothing Then
                 Return wordListCollection
 
