@@ -42,52 +42,13 @@ Module Exceptions
 
             Dim tempCultureRegion As String = System.Globalization.CultureInfo.CurrentCulture.EnglishName
             Dim tempDecimalSeparator As String = System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
-            Dim tempStackTrace As String = String.Empty
-            Try
-                tempStackTrace = ex.StackTrace
-            Catch exAccess As AccessViolationException
-                tempStackTrace = "AccessViolationException"
-            End Try
-
-            Dim sb As New Text.StringBuilder
-            Dim slashIndex, colonIndex, loopCheck As Integer
-            If tempStackTrace <> String.Empty Then
-                'Remove all internal file paths from StackTrace
-                Try
-                    Do
-                        slashIndex = tempStackTrace.IndexOf("\", StringComparison.OrdinalIgnoreCase)
-                        If slashIndex <> -1 Then
-                            ' A backslash at position 0 or 1 makes this length negative. The
-                            ' ArgumentOutOfRangeException is caught below, and the full trace
-                            ' is shown instead.
-                            sb.Append(tempStackTrace.Substring(0, slashIndex - 2))
-                            tempStackTrace = tempStackTrace.Substring(slashIndex, tempStackTrace.Length - slashIndex)
-                        End If
-                        colonIndex = tempStackTrace.IndexOf(":", StringComparison.OrdinalIgnoreCase)
-                        If colonIndex <> -1 AndAlso slashIndex <> -1 Then
-                            tempStackTrace = tempStackTrace.Substring(colonIndex, tempStackTrace.Length - colonIndex)
-                        End If
-                        If tempStackTrace.IndexOfAny("\") = -1 Then
-                            sb.Append(tempStackTrace)
-                        End If
-                        loopCheck += 1
-                        ' The loop stops after 100 passes, whatever text is left.
-                        If loopCheck = 100 Then Exit Do
-                    Loop While tempStackTrace.IndexOfAny("\") > 0
-                Catch exNull As ArgumentNullException
-                    sb.Length = 0 'If something goes wrong just show the entire StackTrace
-                    sb.Append(ex.StackTrace)
-                Catch exOutOfRange As ArgumentOutOfRangeException
-                    sb.Length = 0 'If something goes wrong just show the entire StackTrace
-                    sb.Append(ex.StackTrace)
-                End Try
-            End If
+            Dim strippedStackTrace As String = StripStackTrace(ex)
 
             ' The dialog title uses invariant formatting. The report's date uses the current
             ' culture's long date format.
             Dim tempErrorMessage As String = String.Format(Globalization.CultureInfo.InvariantCulture, "{0}: {1}", ex.GetType(), ex.Message)
 
-            Dim tempErrorReport As String = "EXCEPTION: " & ex.GetType.ToString & ": " & vbCrLf & "DESCRIPTION: " & ex.Message & vbCrLf & "APPLICATION:  " & tempErrorApp & " " & tempErrorTitle & vbCrLf & "DATE:  " & tempErrorDate & vbCrLf & "OPERATING SYSTEM:  " & tempOs & vbCrLf & "VERSION:  " & tempOsVersion & vbCrLf & "REGION:  " & tempCultureRegion & vbCrLf & "DECIMAL SEPARATOR:  " & tempDecimalSeparator & vbCrLf & "SOURCE:  " & ex.Source() & vbCrLf & "STACK: " & sb.ToString & vbCrLf & vbCrLf
+            Dim tempErrorReport As String = "EXCEPTION: " & ex.GetType.ToString & ": " & vbCrLf & "DESCRIPTION: " & ex.Message & vbCrLf & "APPLICATION:  " & tempErrorApp & " " & tempErrorTitle & vbCrLf & "DATE:  " & tempErrorDate & vbCrLf & "OPERATING SYSTEM:  " & tempOs & vbCrLf & "VERSION:  " & tempOsVersion & vbCrLf & "REGION:  " & tempCultureRegion & vbCrLf & "DECIMAL SEPARATOR:  " & tempDecimalSeparator & vbCrLf & "SOURCE:  " & ex.Source() & vbCrLf & "STACK: " & strippedStackTrace & vbCrLf & vbCrLf
 
             'Construct inner exception errors if present
             Dim tempInnerException As String = String.Empty
@@ -151,7 +112,8 @@ Module Exceptions
     End Function
 
     ''' <summary>
-    ''' Returns the stack trace of one exception with internal file paths removed.
+    ''' Returns the stack trace of one exception with internal file paths removed, or
+    ''' "AccessViolationException" when reading the trace throws it.
     ''' </summary>
     Private Function StripStackTrace(ByVal exLevel As Exception) As String
         Dim tempStackTrace As String = String.Empty
@@ -169,6 +131,9 @@ Module Exceptions
                 Do
                     slashIndex = tempStackTrace.IndexOf("\", StringComparison.OrdinalIgnoreCase)
                     If slashIndex <> -1 Then
+                        ' A backslash at position 0 or 1 makes this length negative. The
+                        ' ArgumentOutOfRangeException is caught below, and the full trace is
+                        ' shown instead.
                         sb.Append(tempStackTrace.Substring(0, slashIndex - 2))
                         tempStackTrace = tempStackTrace.Substring(slashIndex, tempStackTrace.Length - slashIndex)
                     End If
@@ -180,6 +145,7 @@ Module Exceptions
                         sb.Append(tempStackTrace)
                     End If
                     loopCheck += 1
+                    ' The loop stops after 100 passes, whatever text is left.
                     If loopCheck = 100 Then Exit Do
                 Loop While tempStackTrace.IndexOfAny("\") > 0
             Catch exNull As ArgumentNullException
