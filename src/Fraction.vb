@@ -159,7 +159,7 @@ Public Class Fraction
 
     Try
 
-      ' A zero numerator, or a denominator of 0 or 1, prints only whl.
+      ' A zero numerator, or a denominator of 0, prints only whl; a denominator of 1 prints whl + num.
       If num = 0 Then
 
         ' fraction may not be initialized or just has whl value
@@ -171,7 +171,7 @@ Public Class Fraction
 
         ' den = 0 or 1.  have a whole number value
         strResult = String.Format(System.Globalization.CultureInfo.InvariantCulture, _
-                                  "{0}", MyMath.Utilities.NumberToCurrentCultureFormat(New Decimal(whl)))
+                                  "{0}", MyMath.Utilities.NumberToCurrentCultureFormat(New Decimal(whl + If(den = 1, num, 0))))
         Return strResult
 
       ElseIf whl = 0 Then

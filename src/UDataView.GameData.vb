@@ -458,7 +458,7 @@ Partial Public Class UDataView
         If Utilities.ShowQuestionMessageYesNoCancel(Me, "Are you sure you want to copy the data in the answers column to the clues column? Any data in the clues column will be overwritten.") = DialogResult.Yes Then
             ' The loop also reaches the new-entry row.
             For Each row As DataGridViewRow In DataGridView1.Rows
-                row.Cells(4).Value = CType(row.Cells(2).Value, String)
+                row.Cells(4).Value = TryCast(row.Cells(2).Value, String)
             Next
         End If
     End Sub
@@ -476,8 +476,8 @@ Partial Public Class UDataView
         For Each row As DataGridViewRow In DataGridView1.Rows
             If CBool(row.Cells(1).FormattedValue) Then
                 dataItem = New GameDataItem()
-                dataItem.Answer = CType(row.Cells(2).Value, String)
-                dataItem.Clue = CType(row.Cells(4).Value, String)
+                dataItem.Answer = TryCast(row.Cells(2).Value, String)
+                dataItem.Clue = TryCast(row.Cells(4).Value, String)
                 dataItem.Picture = ImageUtilities.CopyImage(CType(row.Cells(3).Value, Image))
                 ' Uses the displayed combo text, so the value is "Any" or a column number as text.
                 dataItem.SelectedColumn = CType(row.Cells(5).FormattedValue, String)
@@ -502,8 +502,8 @@ Partial Public Class UDataView
             If Not row.IsNewRow Then
                 dataItem = New GameDataItem()
                 dataItem.Active = CBool(row.Cells(1).FormattedValue)
-                dataItem.Answer = CType(row.Cells(2).Value, String)
-                dataItem.Clue = CType(row.Cells(4).Value, String)
+                dataItem.Answer = TryCast(row.Cells(2).Value, String)
+                dataItem.Clue = TryCast(row.Cells(4).Value, String)
                 dataItem.Picture = ImageUtilities.CopyImage(CType(row.Cells(3).Value, Image))
                 dataItem.SelectedColumn = CType(row.Cells(5).FormattedValue, String)
                 dataItem.Tag = CType(row.Cells(6).Value, String)

@@ -504,9 +504,9 @@ Partial Public Class UDataView
         End If
         If e.ColumnIndex = 5 Then
             Dim aCell As DataGridViewCell = DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex)
-            Dim cellText As String = CStr(aCell.Value).ToLower
+            Dim cellText As String = Convert.ToString(aCell.Value).ToLower
             ' "any" in any letter case, or a numeric string, passes. Anything else becomes "Any",
-            ' including an empty cell, since CStr of Nothing is "".
+            ' including an empty cell, since Convert.ToString of Nothing or DBNull is "".
             If cellText = "any" Or IsNumeric(cellText) Then
                 'all is well
             Else
@@ -611,7 +611,7 @@ Partial Public Class UDataView
                 Else
                     ' Cells that PreSpellCheck rejects are skipped without moving the current
                     ' cell.
-                    If SpellingUtilities.PreSpellCheck(CStr(tCell.Value)) Then
+                    If SpellingUtilities.PreSpellCheck(TryCast(tCell.Value, String)) Then
                         DataGridView1.CurrentCell = tCell
                         tCell.Selected = True
                         tResult = SpellingUtilities.SpellCheckItem(CStr(tCell.Value))

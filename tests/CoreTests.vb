@@ -119,4 +119,20 @@ Public Class CoreTests
         Assert.Equal(2, MyMath.Utilities.GetNumberOfDecimalPlaces(Decimal.Parse("1.50", CultureInfo.InvariantCulture)))
     End Sub
 
+    ''' <summary>
+    ''' A product of whole numbers prints its value, and a tonne converts to centigrams and
+    ''' decigrams (8 and 7 levels down).
+    ''' </summary>
+    <Fact>
+    Public Sub FractionsAndMetricConversionsShowTheirValues()
+        Assert.Equal("6", (New Fraction(0, 0, 3) * New Fraction(0, 0, 2)).ToString())
+        For Each unit In {Tuple.Create("cg", 1, 200000000D), Tuple.Create("dg", 2, 20000000D)}
+            Dim valueSet As New MetricMeasureValueSet
+            valueSet.OriginalUnit.Abbreviation = "t" : valueSet.OriginalUnit.Level = 9 : valueSet.OriginalUnit.Value = 2D
+            valueSet.ConvertedUnit.Abbreviation = unit.Item1 : valueSet.ConvertedUnit.Level = unit.Item2
+            valueSet.CalculateSolution()
+            Assert.Equal(unit.Item3.ToString("N0", CultureInfo.CurrentCulture) & " " & unit.Item1, valueSet.FormattedSolution)
+        Next
+    End Sub
+
 End Class

@@ -107,6 +107,8 @@ Public Class ScreenTests
     ''' Typing into the grid of a second new game (a click in an Answer cell, keys, Tab and Enter:
     ''' over a row, then into the new row), ticking an Active box, Save As and Delete Row (one row,
     ''' then two) leave both item counts at what the grid holds; the Blank Word List counts none.
+    ''' A Column cell cleared with Ctrl+0 goes back to "Any", and a game with an Answer so cleared
+    ''' saves.
     ''' </summary>
     <Fact>
     Public Sub TypedRowsAndTickedBoxKeepTheItemCounts()
@@ -129,6 +131,12 @@ Public Class ScreenTests
                    AssertCountsMatchGrid(view)
                    Assert.Equal({"Maine", "Utah", "Ohio", Nothing}, grid.Rows.Cast(Of DataGridViewRow)().Where(Function(r) r.Index = 0 OrElse r.Index >= 50).Select(Function(r) CStr(r.Cells(2).Value)))
                    Assert.True(CBool(grid.Rows(49).Cells(1).Value))
+                   For Each column As Integer In {5, 2}
+                       grid.CurrentCell = grid.Rows(1).Cells(column)
+                       Ui.PressControlZero(grid)
+                   Next
+                   Assert.Equal("Any", grid.Rows(1).Cells(5).Value)
+                   ws.ButtonItemSave.RaiseClick()
                    For Each rows As Integer() In {({0}), ({1, 2})}
                        grid.ClearSelection()
                        Array.ForEach(rows, Sub(r) grid.Rows(r).Selected = True)

@@ -63,15 +63,17 @@ Public Class SpellingTests
 
     ''' <summary>
     ''' The Spelling command walks each bad word of the answers and clues in order: Change All also
-    ''' mends a later cell without asking, Change, Ignore and Add leave the rest alone, and the
-    ''' closing message ends the walk.
+    ''' mends a later cell without asking, Change, Ignore and Add leave the rest alone, a cell
+    ''' cleared with Ctrl+0 is passed over, and the closing message ends the walk.
     ''' </summary>
     <Fact>
     Public Sub SpellingCommandWalksAnswersAndClues()
         Dim seen As New List(Of String)
         Dim texts As String() = Nothing
         Ui.Run(Sub()
-                   Dim doc As UGameDoc = NewWordList("recieve", "to get somthing", "zorbly", "recieve the ball", "qwxplk", "qwxplk too")
+                   Dim doc As UGameDoc = NewWordList("recieve", "to get somthing", "zorbly", "recieve the ball", "qwxplk", "qwxplk too", "gone", "fine")
+                   doc.MyDataView.DataGridView1.CurrentCell = doc.MyDataView.DataGridView1.Rows(3).Cells(2)
+                   Ui.PressControlZero(doc.MyDataView.DataGridView1)
                    AnswerSpelling(seen, "ButtonChangeAll", "receive")
                    AnswerSpelling(seen, "ButtonChange", "something")
                    AnswerSpelling(seen, "ButtonIgnore")
@@ -83,7 +85,7 @@ Public Class SpellingTests
                    Close(doc)
                End Sub)
         Assert.Equal({"recieve", "to get somthing", "zorbly", "qwxplk", "The spelling check is complete."}, seen)
-        Assert.Equal({"receive", "to get something", "zorbly", "receive the ball", "qwxplk", "qwxplk too"}, texts)
+        Assert.Equal({"receive", "to get something", "zorbly", "receive the ball", "qwxplk", "qwxplk too", Nothing, "fine"}, texts)
         Assert.True(Ui.AllAnswered())
     End Sub
 

@@ -170,6 +170,15 @@ Friend Module Ui
     End Sub
 
     ''' <summary>
+    ''' Presses Ctrl+0 in the grid, which clears its current cell. The grid's key handling is called
+    ''' with the keys, since messages cannot hold down Ctrl under Mono.
+    ''' </summary>
+    Public Sub PressControlZero(ByVal grid As DataGridView)
+        GetType(DataGridView).GetMethod("ProcessDataGridViewKey", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
+            .Invoke(grid, {New KeyEventArgs(Keys.Control Or Keys.D0)})
+    End Sub
+
+    ''' <summary>
     ''' Passes the message as the message loop does: first to PreProcessControlMessage, then, unless
     ''' that used it (True), to the control's window procedure.
     ''' </summary>
